@@ -1,0 +1,743 @@
+Partial Public Class FormMain
+    Inherits Form
+
+    Private Sub setControls()
+        Dim q As String = "GUI Control Initialisierung"
+        Try
+
+
+            lblIntegratorState.Text = "0%"
+            If IsViRAConnected = False Then
+                tsslblInformation.Text = ""
+                tslblConnectionState.Text = "Keine Verbindung (" & cbCOMPorts.Text & ")"
+                btnSnapshotSave.Enabled = False
+                clearColorIndicator()
+            Else
+                tsslblInformation.Text = ""
+            End If
+
+            ' Display options stay usable in snapshot mode without a connection; the module
+            ' settings below need IsViRAConnected.
+            nudScopeMax.Enabled = IsViRAConnected Or IsSnapshotMode
+            cbUnit.Enabled = IsViRAConnected Or IsSnapshotMode
+            nudSnapRadius.Enabled = IsViRAConnected Or IsSnapshotMode
+            cbShowHz.Enabled = IsViRAConnected Or IsSnapshotMode
+            cbShowRPM.Enabled = IsViRAConnected Or IsSnapshotMode
+            cbShowDiagramTitle.Enabled = IsViRAConnected Or IsSnapshotMode
+            nudGridLinesX.Enabled = IsViRAConnected Or IsSnapshotMode
+            nudGridLinesY.Enabled = IsViRAConnected Or IsSnapshotMode
+            cbShowViRAStyleMags.Enabled = IsViRAConnected Or IsSnapshotMode
+
+            cbShowCompEngine.Enabled = IsViRAConnected
+            cbShowCompMain.Enabled = IsViRAConnected
+            cbShowCompMisc.Enabled = IsViRAConnected
+            cbShowComponentNames.Enabled = IsViRAConnected
+            cbShowCompTail.Enabled = IsViRAConnected
+
+            cbIntegrationTime.Enabled = IsViRAConnected
+            lblIntegratorState.Enabled = IsViRAConnected
+            btnIntegrator.Enabled = IsViRAConnected
+
+
+
+            btnPause.Enabled = IsViRAConnected
+            cbRPMLimit.Enabled = IsViRAConnected
+            cbAxis.Enabled = IsViRAConnected
+            nudMeanVal.Enabled = IsViRAConnected
+
+
+            cbModuleEmulation.Enabled = IsViRAConnected
+            btnLive.Enabled = IsViRAConnected
+            cbUseDotLineStyle.Enabled = IsViRAConnected Or IsSnapshotMode
+            cbShowComponentNames.Enabled = IsViRAConnected
+            cbUseSmoothing.Enabled = IsViRAConnected Or IsSnapshotMode
+            cbShowMeasDots.Enabled = IsViRAConnected Or IsSnapshotMode
+            btnScreenshot.Enabled = IsViRAConnected Or IsSnapshotMode
+            btnSaveScreenshot.Enabled = IsViRAConnected Or IsSnapshotMode
+            btnAutoConfHC06.Enabled = IsViRAConnected
+            btnLog.Enabled = IsViRAConnected
+            btnSnapshotSave.Enabled = IsViRAConnected
+            lblXUnit.Visible = IsViRAConnected
+            lblYUnit.Visible = IsViRAConnected
+            btnLicense.Enabled = IsViRAConnected
+            cbSnapshotDetailAsLegend.Enabled = IsViRAConnected Or IsSnapshotMode
+            btnBrowseSnapshotDirectory.Enabled = IsViRAConnected
+            btnSaveSensorConfig.Enabled = IsViRAConnected
+
+
+
+            ' These assignments come last, so the four sub-options are enabled only when connected
+            ' and component names are checked. The earlier lines for the same boxes have no
+            ' lasting effect.
+            cbShowCompMain.Enabled = cbShowComponentNames.Checked And IsViRAConnected
+            cbShowCompEngine.Enabled = cbShowComponentNames.Checked And IsViRAConnected
+            cbShowCompTail.Enabled = cbShowComponentNames.Checked And IsViRAConnected
+            cbShowCompMisc.Enabled = cbShowComponentNames.Checked And IsViRAConnected
+
+
+            nudMainRatio.Enabled = IsViRAConnected
+            nudTailRatio.Enabled = IsViRAConnected
+            nudModelId.Enabled = IsViRAConnected
+            txbModelName.Enabled = IsViRAConnected
+            btnUpdateModule.Enabled = IsViRAConnected
+
+            nudminRPM.Enabled = IsViRAConnected
+            nudMaxRPM.Enabled = IsViRAConnected
+
+            nudAlarmHead.Enabled = IsViRAConnected
+            nudAlarmTail.Enabled = IsViRAConnected
+            nudAlarmMisc.Enabled = IsViRAConnected
+            nudAlarmEngine.Enabled = IsViRAConnected
+            nudRMSAlarm.Enabled = IsViRAConnected
+            ' The port cannot be changed while connected.
+            cbCOMPorts.Enabled = IsViRAConnected = False
+            txbVibEngine.Enabled = IsViRAConnected
+            txbVibIdle.Enabled = IsViRAConnected
+            txbVibMain.Enabled = IsViRAConnected
+            txbVibTail.Enabled = IsViRAConnected
+            txbVibMisc.Enabled = IsViRAConnected
+
+            btnUpdateModule.Enabled = IsViRAConnected
+            btnUpdateModuleConfiguration.Enabled = IsViRAConnected
+            btnTestAlarmEngine.Enabled = IsViRAConnected
+            btnTestAlarmMisc.Enabled = IsViRAConnected
+            btnTestAlarmTail.Enabled = IsViRAConnected
+            btnTestAlarmHead.Enabled = IsViRAConnected
+            btnResetAvg.Enabled = IsViRAConnected
+            btnResetMax.Enabled = IsViRAConnected
+
+            nudSnapshotInterval.Enabled = IsViRAConnected
+            txbSnapshotDirectory.Enabled = IsViRAConnected
+            txbSnapshotVariant.Enabled = IsViRAConnected
+            txbSnapshotSession.Enabled = IsViRAConnected
+
+            cbTakeScreenshot.Enabled = IsViRAConnected
+            btnRecord.Enabled = IsViRAConnected
+
+            cbSensorMode.Enabled = IsViRAConnected
+
+            cbACCScale.Enabled = IsViRAConnected
+            cbGYScale.Enabled = IsViRAConnected
+            btnZoomIn.Enabled = IsViRAConnected Or IsSnapshotMode
+            btnZoomOut.Enabled = IsViRAConnected Or IsSnapshotMode
+            btnMax.Enabled = IsViRAConnected Or IsSnapshotMode
+            btnAutoZoom.Enabled = IsViRAConnected Or IsSnapshotMode
+            btnModuleInfo.Enabled = IsViRAConnected
+
+            lblXUnit.Visible = True
+            lblYUnit.Visible = True
+
+            Cursor = Cursors.Arrow
+            btnResetGForce.Enabled = IsViRAConnected
+            cbUseDI.Enabled = IsViRAConnected
+            btnUpdateUseDi.Enabled = IsViRAConnected
+            cbSetBTPin.Enabled = IsViRAConnected
+            If IsViRAConnected = True Then
+                btnStart.Image = My.Resources.START_OFF
+            Else
+                btnStart.Image = My.Resources.START_ON
+            End If
+
+        Catch ex As Exception
+            MessageBox.Show("Fehler bei der Initialisierung der GUI: " & ex.ToString, q, MessageBoxButtons.OK, MessageBoxIcon.Error)
+        End Try
+    End Sub
+
+    Private Sub DrawXYAxisLegendText()
+        Dim i As Integer = 0
+        Dim x2 As Integer = 0
+        Dim idx As Integer
+        Dim countX As Integer
+
+
+        Dim countY As Integer
+        Dim diffY As Integer
+
+        Dim diff As Integer = intScopeMax - intScopeMin
+        Dim marks As Integer
+
+        ' The tick step is a tenth of the visible range, raised to the next multiple of 10, with a
+        ' minimum of 10. Example: range 1234 gives 123.4, converted to 123, then raised to 130;
+        ' range 0 gives 10. Above 20000 the loop runs out and the step stays unrounded.
+        marks = diff / 10
+
+        For i = 1 To 2000
+            If i * 10 < marks Then
+            Else
+                marks = i * 10
+                Exit For
+            End If
+
+        Next i
+        ' Pixel spacing of the ten X intervals: an 800 px wide diagram gives 80, so labels sit at
+        ' 0, 80 … 800 with values 0 to 10 × marks. A diagram narrower than 6 px makes this 0, and
+        ' the Mod below throws.
+        countX = pbDiagram.Width / 10
+
+        Dim l As Integer = pbDiagram.Location.Y + pbDiagram.Height
+        ' Labels are only created while the flag is set and are appended to Controls and
+        ' XAxisLabels; clearing the flag keeps the next call from adding a second set.
+        If HasToUpdateXAxisLegend Then
+            x2 = 0
+            For idx = 0 To Me.pbDiagram.Width Step 1
+                ' The idx = Width test adds a closing label when the width is not a multiple of
+                ' countX.
+                If idx Mod countX = 0 Or idx = 0 Or idx = pbDiagram.Width Then
+
+                    Dim s As New Label
+                    s.AutoSize = True
+                    s.TextAlign = ContentAlignment.MiddleLeft
+                    s.Text = (x2 * marks).ToString()
+                    s.Width = gr.MeasureString(s.Text, s.Font).Width
+                    x2 = x2 + 1
+
+
+                    s.Location = New Point(idx + pbDiagram.Location.X - s.Width / 2, l)
+                    Me.Controls.Add(s)
+                    XAxisLabels.Add(s)
+
+                End If
+            Next
+            HasToUpdateXAxisLegend = False
+        End If
+
+        If HasToUpdateYAxisLegend Then
+
+            x2 = 0
+            marks = FFTDiagram.Scope.maxVisibleY / 10
+            countY = pbDiagram.Height / 10
+            diffY = 0
+            ' Stops 20 px above the bottom, so no label is drawn at the zero line. Example: height
+            ' 400 and maxVisibleY 20000 give marks 2000 and countY 40, so labels at 0 … 360 px
+            ' read 20000 down to 2000.
+            For idx = 0 To pbDiagram.Height - 20 Step 1
+                If idx Mod countY = 0 Or idx = 0 Then
+                    Dim s As New Label
+                    s.AutoSize = True
+                    s.TextAlign = ContentAlignment.TopLeft
+
+                    If cbShowViRAStyleMags.Checked = True Then
+                        s.Text = genVibInfo(FFTDiagram.Scope.maxVisibleY - marks * diffY)
+                    Else
+                        ' Shown in thousands with format "#.#": 20000 becomes "20", 500 becomes
+                        ' ".5" and 0 becomes an empty string.
+                        s.Text = ((FFTDiagram.Scope.maxVisibleY - marks * diffY) / 1000).ToString("#.#")
+                    End If
+                    s.Width = gr.MeasureString(s.Text, s.Font).Width
+
+                    diffY = diffY + 1
+
+                    s.Location = New Point(pbDiagram.Width + pbDiagram.Location.X, pbDiagram.Location.Y + idx - 5)
+                    Me.Controls.Add(s)
+                    YAxisLabels.Add(s)
+
+                End If
+            Next
+            HasToUpdateYAxisLegend = False
+        End If
+
+        If bolUseHz Then lblXUnit.Text = "[Hz]" Else lblXUnit.Text = "[UpM]"
+        lblXUnit.Visible = True
+    End Sub
+
+    Private Sub btnStart_Click(sender As Object, e As EventArgs) Handles btnStart.Click
+        ' Guards against re-entry: Application.DoEvents further down lets a second click run this
+        ' handler while the first is still inside it.
+        Static IsStarted As Boolean = False
+        If IsStarted = True Then Exit Sub
+        Focus()
+        IsStarted = True
+        If bolStartMode = True Then
+            ' Start
+
+            ShouldThreadStop = False
+            Try
+                FFTDiagram.removeMarker(-1)
+                FFTDiagram.ClearDiagram()
+                FFTDiagram.UpdateDiagram()
+                FFTDiagram.DrawXAxisGrid(NUM_GRID_X)
+                FFTDiagram.DrawYAxisGrid(NUM_GRID_Y)
+
+                bolStartMode = False
+                btnStart.Image = My.Resources.START_OFF
+                IsInitialConfigRead = False
+                RMS = 0
+                AverageRMS = 0
+                MaxRMS = 0
+
+                ' Open COM connection
+
+                If cbCOMPorts.Text = String.Empty Then
+                    ' Auto-select COM port
+
+                    FindAvailableWindowsCOMPorts()
+                End If
+
+                ViRACOMPort = cbCOMPorts.Text
+                If ViRACOMPort = String.Empty Then
+                    ' Error
+
+                    Dim s As New System.Text.StringBuilder
+                    With s
+                        .AppendLine("Die Verbindung zu ViRA konnte nicht hergestellt werden!")
+                        .AppendLine("")
+                        .AppendLine("1. Prüfen Sie die Treiberinstallation")
+                        .AppendLine("2. Prüfen Sie den Anschluss von ViRA an den Computer")
+                        .AppendLine("3. Prüfen Sie die Stromversorgung von ViRA")
+                        .AppendLine("")
+                        .AppendLine("Fehlermeldung:")
+                        .AppendLine("Kein COM-Port gefunden")
+                    End With
+                    MessageBox.Show(s.ToString(), "Verbindungsfehler", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                    ' The guard must be cleared here because Exit Sub skips the reset at the end
+                    ' of the handler; the Finally block still runs setControls.
+                    IsStarted = False
+                    Exit Sub
+                End If
+
+                SerialCOMTask = New Threading.Thread(AddressOf SerialHandler)
+
+                ' Set before the serial thread starts, so nothing the new thread writes to this
+                ' flag can be overwritten afterwards.
+                IsNewConfigFromViRA = False
+                SerialCOMTask.Start()
+                FFTDiagram.SetChannelActive(0, True)
+                FFTDiagram.setChannelName(0, "Live")
+                IsViRAConnected = True
+                IsFFTComplete = False
+                IsIntegratorFilled = False
+                IntegratorCount = 0
+                HasToUpdateXAxisLegend = True
+                HasToUpdateYAxisLegend = True
+                setControls()
+                Threading.Thread.Sleep(200)
+                Application.DoEvents()
+                ' Cleared before DiagramLoopProc is entered, so a click arriving while that call
+                ' runs is handled rather than rejected by the guard.
+                IsStarted = False
+                DiagramLoopProc()
+
+
+            Catch ex As Exception
+                Throw ex
+            Finally
+
+                setControls()
+            End Try
+        Else
+            IsStarted = True
+            ' Stop
+
+            Try
+
+                bolStartMode = True
+                btnStart.Image = My.Resources.START_ON
+                IsViRAConnected = False
+
+                ViRATerminal.lbTerminal.Items.Clear()
+                If IsSnapshotMode = False Then
+                    Dim startTime As Date = DateTime.Now.AddSeconds(5) ' extended timeout from 1 to 5 s
+                    If Not SerialPortViRA Is Nothing Then
+
+                        ' Polls for up to five seconds until the port reports closed; DoEvents
+                        ' keeps the window responsive, and the deadline check below turns a
+                        ' timeout into the error shown by the Catch block.
+                        While SerialPortViRA.IsOpen = True And DateTime.Now < startTime
+                            Threading.Thread.Sleep(25)
+                            Application.DoEvents()
+                        End While
+
+                        SerialPortViRA = Nothing
+
+
+                    End If
+
+                    Dim idx As Integer
+                    For idx = 0 To 4
+                        FFTDiagram.SetChannelActive(idx, False)
+                    Next
+                    ' Also reached when SerialPortViRA is already Nothing; then it only fires if
+                    ' more than five seconds have passed since startTime was taken.
+                    If DateTime.Now > startTime Then Throw New Exception("ViRA Modul hat nicht in vorgegebener Zeit geantwortet!")
+
+
+                Else
+                    ' In snapshot mode there is no port to wait for; leaving snapshot mode is all
+                    ' that is needed.
+                    IsSnapshotMode = False
+                End If
+                ' remove alarms in non-live ui
+                Dim j As Integer
+                For j = 1 To 4
+                    UnloadSnapshot(j)
+                Next
+
+                setLiveInfo(-1)
+
+
+
+
+            Catch ex As Exception
+                Dim s As New System.Text.StringBuilder
+                With s
+                    .AppendLine("Fehler beim beenden der Verbindung mit ViRA!")
+                    .AppendLine("")
+                    .AppendLine("Fehlermeldung:")
+                    .AppendLine(ex.Message)
+                End With
+                MessageBox.Show(s.ToString(), "Verbindungsfehler", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                bolStartMode = True
+            Finally
+                setControls()
+            End Try
+
+        End If
+        IsStarted = False
+
+    End Sub
+
+    ''' <summary>
+    ''' Form Load
+    ''' </summary>
+    Private Sub FormMain_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+        Try
+            Text = AppTitle & " V" & AppVersion & " -  Vibration Reporting & Analysis © 2014-2018 Max Mustermann / Beispielfirma"
+            FindAvailableWindowsCOMPorts()
+
+            Try
+                cbIntegrationTime.Text = "Normal"
+                Dim myMySettings As My.MySettings = My.MySettings.Default
+                txbSnapshotDirectory.Text = myMySettings.strSnapshotDirectory
+                txbSnapshotSession.Text = myMySettings.strSnapshotSession
+                If myMySettings.strCOMPort <> "" Then
+
+                    ' The saved port is restored only if it is still among the ports listed by
+                    ' FindAvailableWindowsCOMPorts, which therefore runs first.
+                    If cbCOMPorts.Items.IndexOf(myMySettings.strCOMPort) <> -1 Then cbCOMPorts.Text = myMySettings.strCOMPort
+                End If
+
+                ' Any stored unit other than "Hz" selects the second entry.
+                If myMySettings.cbUnit = "Hz" Then cbUnit.SelectedIndex = 0 Else cbUnit.SelectedIndex = 1
+                bolUseHz = myMySettings.cbUnit = "Hz"
+
+                ' Stored values below 1000 are raised to 1000 before they reach nudScopeMax.
+                If myMySettings.maxFrequency < 1000 Then myMySettings.maxFrequency = 1000
+                nudScopeMax.Value = myMySettings.maxFrequency
+                nudGridLinesX.Value = myMySettings.NUM_GRID_X
+                nudGridLinesY.Value = myMySettings.NUM_GRID_Y
+                IsAutoZoomModeActive = True
+                cbShowHz.Checked = myMySettings.bolShowHz
+                cbShowViRAStyleMags.Checked = myMySettings.bolShowViRAStyleMags
+                cbTakeScreenshot.Checked = myMySettings.bolTakeScreenshot
+                cbSnapshotDetailAsLegend.Checked = myMySettings.bolSnapshotDetailAsLegend
+                cbUseDotLineStyle.Checked = myMySettings.boluseDotLine
+                cbUseSmoothing.Checked = myMySettings.bolUseHighQual
+                cbShowComponentNames.Checked = myMySettings.bolShowComponentName
+                cbShowCompMain.Checked = myMySettings.bolShowComponentMain
+                cbShowCompTail.Checked = myMySettings.bolShowComponentTail
+                cbShowMeasDots.Checked = myMySettings.bolShowMeas
+                cbShowCompEngine.Checked = myMySettings.bolShowComponentEngine
+                cbShowCompMisc.Checked = myMySettings.bolShowComponentMisc
+                cbLanguage.Text = "DE"
+                pbChannelColorLive.BackColor = myMySettings.colLive
+                pbChannelColor1.BackColor = myMySettings.colChannel1
+                pbChannelColor2.BackColor = myMySettings.colChannel2
+                pbChannelColor3.BackColor = myMySettings.colChannel3
+                pbChannelColor4.BackColor = myMySettings.colChannel4
+
+
+                cbIntegrationTime.SelectedIndex = My.Settings.SelectedIntegrator
+                cbBaudRate.Text = "115200"
+                SetComponentName()
+                ' Asked only once. The answer and the cleared flag reach disk only when
+                ' FormClosing calls Save.
+                If myMySettings.bolFirstStart Then
+                    If MessageBox.Show("Soll bei Programmstart automatisch nach Updates gesucht werden?" & CR & CR & "Die Einstellung kann jederzeit im Reiter 'Setup'-'Analyse Software' geändert werden!", "ViRA Update", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.Yes Then
+                        myMySettings.bolAutoCheckUpateOnStart = True
+                    Else
+                        myMySettings.bolAutoCheckUpateOnStart = False
+                    End If
+                    myMySettings.bolFirstStart = False
+                End If
+                cbAutoCheckUpdateOnStart.Checked = myMySettings.bolAutoCheckUpateOnStart
+                nudSnapRadius.Value = myMySettings.SNAP_RADIUS
+                myMySettings = Nothing
+            Catch ex As Exception
+
+                ' Settings errors are reported, and loading continues with whatever was set so
+                ' far.
+                MessageBox.Show("Fehler beim Ladevorgang für gespeicherte Einstellung: " & CR & ex.Message, "Settings", MessageBoxButtons.OK, MessageBoxIcon.Error)
+
+            End Try
+
+
+            ' DrawXYAxisLegendText measures label text with gr, so it must exist before any legend
+            ' is drawn.
+            gr = pbDiagram.CreateGraphics
+            setControls()
+            nudMainRatio.BackColor = Color.White
+            nudTailRatio.BackColor = Color.White
+            txbModelName.BackColor = Color.White
+            BitmapFFTDiagram = New Bitmap(pbDiagram.Width, pbDiagram.Height)
+            BitmapDiagramHeader = New Bitmap(pbDiagramHeader.Width, pbDiagramHeader.Height)
+            FFTDiagram = New garvazaDiagram(pbDiagram, Font)
+
+
+            With FFTDiagram.Scope
+                .maxY = 100000000
+                ' Starts between the zoom limits of 1000 and 10000000.
+                .maxVisibleY = 20000
+                .maxX = 30000
+                .maxVisibleX = 30000
+            End With
+            Dim idx As Integer
+            ' Channel 0 is live data and 1 to 4 are snapshots, matching the colour assignments
+            ' below; all start inactive.
+            For idx = 0 To 4
+                FFTDiagram.SetChannelActive(idx, False)
+            Next
+            FFTDiagram._bolShowMeas = cbShowMeasDots.Checked
+            FFTDiagram.DrawXAxisGrid(NUM_GRID_X)
+            FFTDiagram.DrawYAxisGrid(NUM_GRID_Y)
+            FFTDiagram.DrawXAxisMarks()
+            FFTDiagram.DrawYAxisMarks()
+            DrawXYAxisDiagramLegend()
+
+
+            pbDiagram.Image = FFTDiagram.Image()
+
+            With My.MySettings.Default
+                FFTDiagram._channelColor(0) = .colLive
+                FFTDiagram._channelColor(1) = .colChannel1
+                FFTDiagram._channelColor(2) = .colChannel2
+                FFTDiagram._channelColor(3) = .colChannel3
+                FFTDiagram._channelColor(4) = .colChannel4
+                FFTDiagram.updateColors()
+            End With
+            updateChannelColors()
+
+        Catch ex As Exception
+            ' Any failure during setup ends the process with exit code 1.
+            MessageBox.Show("Fehler bei der Initalisierung: " & CR & ex.ToString(), "GUI Fehler", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Environment.Exit(1)
+        End Try
+
+    End Sub
+
+    Private Sub SetComponentName()
+    End Sub
+
+
+    Private Sub FormMain_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
+        IsViRAConnected = False
+        IsSnapshotMode = False
+
+        Dim myMySettings As My.MySettings = My.MySettings.Default
+        ' The lower limit is always stored as 0.
+        myMySettings.minFrequency = 0
+        myMySettings.maxFrequency = CInt(nudScopeMax.Value)
+        myMySettings.cbUnit = cbUnit.Text
+        myMySettings.strCOMPort = cbCOMPorts.Text
+        myMySettings.bolShowRPM = cbShowRPM.Checked
+        myMySettings.bolShowHz = cbShowHz.Checked
+        myMySettings.SNAP_RADIUS = nudSnapRadius.Value
+
+        myMySettings.bolShowViRAStyleMags = cbShowViRAStyleMags.Checked
+        myMySettings.bolUseHighQual = cbUseSmoothing.Checked
+        myMySettings.bolShowComponentName = cbShowComponentNames.Checked
+        myMySettings.bolShowComponentMain = cbShowCompMain.Checked
+        myMySettings.bolShowComponentTail = cbShowCompTail.Checked
+        myMySettings.bolShowComponentEngine = cbShowCompEngine.Checked
+        myMySettings.bolShowComponentMisc = cbShowCompMisc.Checked
+        myMySettings.colLive = pbChannelColorLive.BackColor
+        myMySettings.colChannel1 = pbChannelColor1.BackColor
+        myMySettings.colChannel2 = pbChannelColor2.BackColor
+        myMySettings.colChannel3 = pbChannelColor3.BackColor
+        myMySettings.colChannel4 = pbChannelColor4.BackColor
+
+        myMySettings.strSnapshotDirectory = txbSnapshotDirectory.Text
+        myMySettings.strSnapshotVariant = txbSnapshotVariant.Text
+        myMySettings.strSnapshotSession = txbSnapshotSession.Text
+        myMySettings.bolTakeScreenshot = cbTakeScreenshot.Checked
+        myMySettings.bolSnapshotDetailAsLegend = cbSnapshotDetailAsLegend.Checked
+
+        myMySettings.bolAutoCheckUpateOnStart = cbAutoCheckUpdateOnStart.Checked
+        myMySettings.boluseDotLine = cbUseDotLineStyle.Checked
+        myMySettings.bolShowComponentName = cbShowComponentNames.Checked
+        myMySettings.bolShowMeas = cbShowMeasDots.Checked
+
+        myMySettings.NUM_GRID_X = nudGridLinesX.Value
+        myMySettings.NUM_GRID_Y = nudGridLinesY.Value
+
+        myMySettings.SelectedIntegrator = cbIntegrationTime.SelectedIndex
+
+        ' Changes made to settings in FormMain_Load, such as the update-check choice, persist from
+        ' this Save.
+        myMySettings.Save()
+        myMySettings = Nothing
+    End Sub
+
+    Public Sub sendViRAcommand(cmd As String)
+        Try
+            ' mtx serialises access to SerialCommandsToSend. The command is only queued here;
+            ' clearing HasViRAProcessedCommands lets WaitUntilViRAHasProcessedCommands wait for
+            ' it.
+            mtx.WaitOne()
+            ViRATerminal.lbTerminal.Items.Add("[" & cmd.ToUpper & "]")
+            ViRATerminal.lbTerminal.Items.Add("")
+
+            SerialCommandsToSend.Add(cmd)
+
+            ViRATerminal.txbTerminalCmd.Text = ""
+            HasViRAProcessedCommands = False
+
+        Catch ex As Exception
+            ViRATerminal.lbTerminal.Items.Add("CMD send failed")
+        Finally
+            ' Released in Finally so a failure while adding to the terminal or the queue does not
+            ' leave the mutex held.
+            mtx.ReleaseMutex()
+        End Try
+
+    End Sub ' sendViRAcommand
+
+    ''' <summary>
+    ''' Polls for up to four seconds with DoEvents, so other UI events can run meanwhile. A timeout
+    ''' is only written to the terminal; the method returns normally either way.
+    ''' </summary>
+    Public Sub WaitUntilViRAHasProcessedCommands()
+        Dim startTime As Date = DateTime.Now.AddSeconds(4)
+
+        While HasViRAProcessedCommands = False And DateTime.Now < startTime
+            Threading.Thread.Sleep(25)
+            Application.DoEvents()
+        End While
+
+        updateTerminalBox()
+        If DateTime.Now > startTime Then ViRATerminal.lbTerminal.Items.Add("Timeout waiting on ViRA command execute")
+
+    End Sub
+
+    Public Function GetAppropriateFFTFrequency(ByVal dblFreq As Double) As Double
+        For idx = 0 To 1022
+            ' Reads FFTFrequencies(idx + 1) up to index 1023, so the table must hold at least 1024
+            ' entries.
+            If FFTFrequencies(idx) <= dblFreq And FFTFrequencies(idx + 1) > dblFreq Then
+                ' The lower neighbour wins ties: with bins 10 and 20, an input of 15 returns 10.
+                ' Every other case, including inputs outside the table, falls through to the
+                ' unchanged input.
+                If Math.Abs(FFTFrequencies(idx + 1) - dblFreq) >= Math.Abs(FFTFrequencies(idx) - dblFreq) Then
+                    Return FFTFrequencies(idx)
+                End If
+            End If
+        Next
+        Return dblFreq
+    End Function
+
+    Private Sub pbFreqSpectrum_MouseMove(sender As Object, e As MouseEventArgs) Handles pbDiagram.MouseMove
+
+        If IsViRAConnected Or IsSnapshotMode Then
+            ' Gives the picture box focus so that mouse wheel events, which go to the focused
+            ' control, reach pbDiagram_MouseWheel.
+            pbDiagram.Focus()
+            MouseY = e.Y
+            MouseX = e.X
+            Dim dblCursorFreq As Double = DiagXValueToFrequency(MouseX)
+
+            ' While intPeakChannel is -1 the cursor info label keeps its previous text.
+            If intPeakChannel <> -1 Then
+                Dim strPeakInfo As String = "+: " & generateFreqRPMMagInfo(dblCursorFreq, FFTDiagram.getDiagramValueAtX(e.X, 0))
+                lblCursorInfo.Text = strPeakInfo
+            End If
+            HasSomethingChanged = True
+        End If
+    End Sub
+
+
+    Private Sub txbSerialPort_Enter(sender As Object, e As EventArgs)
+        getPortNamesSafe()
+    End Sub
+
+    ''' <summary>
+    ''' Rounds val up on a stepped grid: step 1 below 10, 10 below 100, 100 below 1000 and so on,
+    ''' then steps of 100000 from 1000000 on. Examples: 47 gives 50, 250 gives 300, 1234567 gives
+    ''' 1300000, and 1 or less gives 1. val must not exceed 100000000, because count then stops
+    ''' growing and the loop never ends.
+    ''' </summary>
+    Private Function getNextDimension(val As Integer) As Integer
+        Dim count As Integer = 1
+        While count < val
+            If count < 10 Then
+                count = count + 1
+            ElseIf count < 100 Then
+                count = count + 10
+
+            ElseIf count < 1000 Then
+                count = count + 100
+
+            ElseIf count < 10000 Then
+                count = count + 1000
+            ElseIf count < 100000 Then
+                count = count + 10000
+
+            ElseIf count < 1000000 Then
+                count = count + 100000
+
+            ElseIf count < 100000000 Then
+                count = count + 100000
+            End If
+        End While
+        Return count
+    End Function
+
+    Public Sub zoomin()
+        With FFTDiagram.Scope
+            ' Each step removes 20 % of the visible height while it is above 1000. From 1200 one
+            ' step goes to 960, so the floor can be undershot once. Example: 20000 becomes 16000.
+            If .maxVisibleY > 1000 Then
+                .maxVisibleY = .maxVisibleY - 0.2 * .maxVisibleY
+                HasToUpdateYAxisLegend = True
+                HasSomethingChanged = True
+            Else
+                HasToUpdateYAxisLegend = False
+            End If
+
+        End With
+    End Sub
+
+    Public Sub zoomOut()
+        With FFTDiagram.Scope
+            ' Grows by only 10 %, so zooming in and back out does not return to the start: 20000 →
+            ' 16000 → 17600. Growth stops once the height reaches 10000000.
+            If .maxVisibleY < 10000000 Then
+                .maxVisibleY = .maxVisibleY + 0.1 * .maxVisibleY
+                HasToUpdateYAxisLegend = True
+                HasSomethingChanged = True
+            Else
+                HasToUpdateYAxisLegend = False
+            End If
+        End With
+
+    End Sub
+
+    Private Sub pbDiagram_MouseWheel(sender As Object, e As MouseEventArgs) Handles pbDiagram.MouseWheel
+        Try
+            If IsAutoZoomModeActive = True Then btnAutoZoom_Click(Me, Nothing)
+
+            ' One notch is 120 units, so with 3 lines per notch this gives 3. Each wheel event
+            ' moves one zoom step whatever its size. A system setting of 0 lines makes every turn
+            ' zoom out, and page-wise scrolling (-1) reverses the direction.
+            If CInt(e.Delta * SystemInformation.MouseWheelScrollLines / 120) > 0 Then zoomin() Else zoomOut()
+            HasSomethingChanged = True
+
+        Catch ex As Exception
+            MessageBox.Show("Fehler bei Diagramm-Zoom:" & ex.ToString, "Fehler bei Zoom", MessageBoxButtons.OK, MessageBoxIcon.Error)
+        End Try
+    End Sub
+
+    Private Sub btnSearchCOMPorts_Click(sender As Object, e As EventArgs) Handles btnSearchCOMPorts.Click
+        FindAvailableWindowsCOMPorts()
+    End Sub
+
+
+End Class
