@@ -53,8 +53,8 @@ Partial Public Class FormMain
     Public IsFirmwareDownloadComplete As Boolean = False
 
 
-    Public WebClientGUI As New WebClient
-    Public WebClientFirmware As New WebClient
+    Public WithEvents WebClientGUI As New WebClient
+    Public WithEvents WebClientFirmware As New WebClient
 
     ''' <summary>
     ''' SerialHandler sets this back to True whenever a session ends.

@@ -480,7 +480,7 @@ Partial Public Class FormMain
             txbModelName.BackColor = Color.White
             BitmapFFTDiagram = New Bitmap(pbDiagram.Width, pbDiagram.Height)
             BitmapDiagramHeader = New Bitmap(pbDiagramHeader.Width, pbDiagramHeader.Height)
-            FFTDiagram = New garvazaDiagram(pbDiagram, Font)
+            FFTDiagram = New peanDiagram(pbDiagram, Font)
 
 
             With FFTDiagram.Scope
@@ -739,5 +739,473 @@ Partial Public Class FormMain
         FindAvailableWindowsCOMPorts()
     End Sub
 
+#Region "COM Ports and Terminal"
+
+    '' The serial port names, an empty list when they cannot be read
+    Public Function getPortNamesSafe() As String()
+        Try
+            Return IO.Ports.SerialPort.GetPortNames()
+        Catch ex As Exception
+            Return New String() {}
+        End Try
+    End Function
+
+    ''' <summary>
+    ''' Fills cbCOMPorts with the ports; a selection that is still listed stays, else the first
+    ''' port is selected.
+    ''' </summary>
+    Private Sub FindAvailableWindowsCOMPorts()
+        Dim strSelected As String = cbCOMPorts.Text
+        Dim astrPorts() As String = getPortNamesSafe()
+        Array.Sort(astrPorts)
+        cbCOMPorts.Items.Clear()
+        cbCOMPorts.Items.AddRange(astrPorts)
+        If cbCOMPorts.Items.Contains(strSelected) Then
+            cbCOMPorts.Text = strSelected
+        ElseIf cbCOMPorts.Items.Count > 0 Then
+            cbCOMPorts.SelectedIndex = 0
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Asks each port for a frame ("@") and returns True with the first port that answers "[OK]".
+    ''' </summary>
+    Private Function probeCOMPorts(ByRef port As String) As Boolean
+        For Each strPort As String In getPortNamesSafe()
+            Try
+                Using probePort As New IO.Ports.SerialPort(strPort, 115200)
+                    probePort.ReadTimeout = 1000
+                    probePort.WriteTimeout = 1000
+                    probePort.Open()
+                    probePort.DiscardInBuffer()
+                    probePort.Write("@")
+                    Dim dtEnd As DateTime = DateTime.Now.AddMilliseconds(1500)
+                    While DateTime.Now < dtEnd
+                        If probePort.ReadTo(EOL).Trim = "[OK]" Then
+                            port = strPort
+                            Return True
+                        End If
+                    End While
+                End Using
+            Catch ex As Exception
+                ' No module answers on this port
+            End Try
+        Next
+        Return False
+    End Function
+
+    '' Called by the serial thread: only collects the line, updateTerminalBox shows it
+    Private Sub addTerminalListLine(ByVal line As String)
+        SyncLock lstTerminal
+            lstTerminal.Add(line)
+        End SyncLock
+    End Sub
+
+    '' Moves the collected lines into the terminal window (UI thread)
+    Private Sub updateTerminalBox()
+        SyncLock lstTerminal
+            If lstTerminal.Count = 0 Then Exit Sub
+            ViRATerminal.lbTerminal.Items.AddRange(lstTerminal.ToArray())
+            lstTerminal.Clear()
+        End SyncLock
+        ViRATerminal.lbTerminal.TopIndex = ViRATerminal.lbTerminal.Items.Count - 1
+    End Sub
+
+    Private Sub btnLog_Click(sender As Object, e As EventArgs) Handles btnLog.Click
+        If ViRATerminal.Visible Then
+            ViRATerminal.Hide()
+            btnLog.Image = My.Resources.LOG_OFF
+        Else
+            ViRATerminal.Show()
+            btnLog.Image = My.Resources.LOG_ON
+        End If
+    End Sub
+
+    Private Sub btnModuleInfo_Click(sender As Object, e As EventArgs) Handles btnModuleInfo.Click
+        sendViRAcommand("modstat")
+        ViRATerminal.Show()
+        btnLog.Image = My.Resources.LOG_ON
+    End Sub
+
+    Private Sub btnAutoSearch_Click(sender As Object, e As EventArgs) Handles btnAutoSearch.Click
+        Dim strPort As String = ""
+        Cursor = Cursors.WaitCursor
+        If probeCOMPorts(strPort) Then
+            FindAvailableWindowsCOMPorts()
+            cbCOMPorts.Text = strPort
+        Else
+            MessageBox.Show("Es wurde kein ViRA Modul gefunden!", "Automatische Erkennung", MessageBoxButtons.OK, MessageBoxIcon.Information)
+        End If
+        Cursor = Cursors.Arrow
+    End Sub
+
+    Private Sub cbCOMPorts_SelectedIndexChanged(sender As Object, e As EventArgs) Handles cbCOMPorts.SelectedIndexChanged
+        If Not IsViRAConnected Then tslblConnectionState.Text = "Keine Verbindung (" & cbCOMPorts.Text & ")"
+    End Sub
+
+#End Region
+
+#Region "GUI State"
+
+    '' While commands are exchanged with ViRA no other change can be started
+    Private Sub disableGUI()
+        For Each ctrl As Control In Controls
+            ctrl.Enabled = False
+        Next
+        Cursor = Cursors.WaitCursor
+    End Sub
+
+    Private Sub enableGUI()
+        For Each ctrl As Control In Controls
+            ctrl.Enabled = True
+        Next
+        setControls()
+    End Sub
+
+    '' Resets the change marks (BurlyWood) of the module settings
+    Private Sub clearColorIndicator()
+        For Each ctrl As Control In New Control() {nudMaxRPM, nudminRPM, nudMainRatio, nudTailRatio, txbModelName, nudRMSAlarm,
+                                                   cbACCScale, cbSensorMode, cbGYScale, cbAxis, cbRPMLimit, cbModuleEmulation, nudMeanVal,
+                                                   txbVibMain, txbVibTail, txbVibMisc, txbVibEngine, txbVibIdle,
+                                                   nudAlarmHead, nudAlarmTail, nudAlarmMisc, nudAlarmEngine}
+            ctrl.BackColor = Color.White
+        Next
+    End Sub
+
+#End Region
+
+#Region "Live Analysis"
+
+    '' Draws the diagram without a connection (snapshot mode)
+    Private WithEvents tmrSnapshotDiagram As New Windows.Forms.Timer With {.Interval = 50, .Enabled = True}
+
+    '' When the next automatic snapshot is due
+    Private dtNextAutomaticSnapshot As DateTime
+
+    '' Runs on the UI thread while connected to ViRA and shows what SerialHandler receives
+    Private Sub DiagramLoopProc()
+        While IsViRAConnected
+            If IsNewConfigFromViRA Then showModuleConfiguration()
+            If IsFFTComplete Or HasSomethingChanged Then drawDiagram()
+            showLiveValues()
+            updateTerminalBox()
+            If bolSnapshotAutomatic AndAlso DateTime.Now >= dtNextAutomaticSnapshot Then
+                dtNextAutomaticSnapshot = DateTime.Now.AddSeconds(nudSnapshotInterval.Value)
+                btnSnapshotSave_Click(Me, Nothing)
+            End If
+            Application.DoEvents()
+            Threading.Thread.Sleep(20)
+        End While
+        setControls()
+    End Sub
+
+    '' Shows the configuration read from ViRA; the change handlers skip while IsNewConfigFromViRA is set
+    Private Sub showModuleConfiguration()
+        Try
+            nudModelId.Value = modelId
+            txbModelName.Text = modelName
+            nudMainRatio.Value = mainRatio
+            nudTailRatio.Value = tailRatio
+            nudminRPM.Value = minHeadRPM
+            nudMaxRPM.Value = maxHeadRPM
+            nudMinTailRPM.Value = minmainRPM
+            nudMaxTailRPM.Value = maxmainRPM
+            nudMinEngineRPM.Value = minEngineRPM
+            nudMaxEngineRPM.Value = maxEngineRPM
+            nudRMSAlarm.Value = strRMSAlarm
+            txbVibMain.Text = strVibHead
+            txbVibTail.Text = strVibTail
+            txbVibEngine.Text = strVibEngine
+            txbVibMisc.Text = strVibMisc
+            txbVibIdle.Text = strVibIdle
+            Dim astrTones() As String = strAlarmTones.Split("/"c)
+            nudAlarmHead.Value = astrTones(0)
+            nudAlarmTail.Value = astrTones(1)
+            nudAlarmEngine.Value = astrTones(2)
+            nudAlarmMisc.Value = astrTones(3)
+            cbSensorMode.Text = strSense
+            cbACCScale.Text = strACCScale
+            cbGYScale.Text = strGYScale
+            cbAxis.Text = strAxis
+            cbRPMLimit.Text = strRPMMAx
+            cbModuleEmulation.Text = strEmulationType
+            nudMeanVal.Value = strMeanValCount
+            cbUseDI.Checked = UseDelayedInit
+            lblFirmwareVersion.Text = VERSION
+        Catch ex As Exception
+            tsslblInformation.Text = "Konfiguration unvollständig: " & ex.Message
+        End Try
+        clearColorIndicator()
+        IsNewConfigFromViRA = False
+    End Sub
+
+    '' The mean of the integrator rows filled so far
+    Private Function getIntegratorMean() As Double()
+        Dim intRows As Integer = If(IsIntegratorFilled, MaxIntegratorDepth, Math.Max(IntegratorCount, 1))
+        Dim adblMean(FFT_SIZE_RESULT - 1) As Double
+        For i As Integer = 0 To FFT_SIZE_RESULT - 1
+            For r As Integer = 0 To intRows - 1
+                adblMean(i) += IntegratorFFTMagnitudes(r, i)
+            Next
+            adblMean(i) /= intRows
+        Next
+        Return adblMean
+    End Function
+
+    '' Draws the live channel and the loaded snapshots with the options of the diagram tab
+    Private Sub drawDiagram()
+        HasSomethingChanged = False
+        If IsViRAConnected And IsFFTComplete Then
+            IsFFTComplete = False
+            If UseIntegrator Then
+                FFTDiagram.setRawData(FFTFreqs, getIntegratorMean(), FFT_SIZE_RESULT, 60, 1, 0)
+            Else
+                FFTDiagram.setRawData(FFTFreqs, FFTMagnitudes, FFT_SIZE_RESULT, 60, 1, 0)
+            End If
+        End If
+        FFTDiagram.SetChannelActive(0, IsViRAConnected And bolShowLive)
+        Dim cbChannels() As CheckBox = {cbChannel1, cbChannel2, cbChannel3, cbChannel4}
+        For ch As Integer = 1 To 4
+            FFTDiagram.SetChannelActive(ch, cbChannels(ch - 1).Checked)
+            FFTDiagram.setChannelName(ch, If(cbSnapshotDetailAsLegend.Checked, generateSnapshotLblHeader(snapshotInfo(ch)), "Kanal " & ch))
+        Next
+        If IsAutoZoomModeActive Then
+            Dim dblLastMaxY As Double = FFTDiagram.Scope.maxVisibleY
+            FFTDiagram.zoom2fit(FFT_SIZE_RESULT)
+            If dblLastMaxY <> FFTDiagram.Scope.maxVisibleY Then HasToUpdateYAxisLegend = True
+        End If
+        bolShowHz = cbShowHz.Checked
+        bolShowRpm = cbShowRPM.Checked
+        With FFTDiagram
+            .Scope.maxVisibleX = intScopeMaxRPM
+            ._bolShowMeas = cbShowMeasDots.Checked
+            ._bolUseDotLine = cbUseDotLineStyle.Checked
+            ._bolHighQuality = cbUseSmoothing.Checked
+            ._bolShowMax = IsShowMaxMagnitudeModeActive
+            .removeMarker(-1)
+            If IsDiagramFocused Then .addMarker(snapMarkerX(MouseX))
+            .ClearDiagram()
+            .DrawXAxisGrid(NUM_GRID_X)
+            .DrawYAxisGrid(NUM_GRID_Y)
+            .DrawXAxisMarks()
+            .DrawYAxisMarks()
+            .UpdateDiagram()
+        End With
+        drawDiagramLabels(FFTDiagram.Image())
+        pbDiagram.Image = FFTDiagram.Image()
+        pbDiagram.Refresh()
+        If HasToUpdateXAxisLegend Or HasToUpdateYAxisLegend Then DrawXYAxisDiagramLegend()
+    End Sub
+
+    '' The marker snaps to the highest point within nudSnapRadius pixels
+    Private Function snapMarkerX(ByVal x As Integer) As Integer
+        Dim ch As Integer = If(IsViRAConnected, 0, Math.Max(intPeakChannel, 0))
+        Dim intBestX As Integer = x
+        For dx As Integer = -nudSnapRadius.Value To nudSnapRadius.Value
+            If FFTDiagram.getDiagramValueAtX(x + dx, ch) > FFTDiagram.getDiagramValueAtX(intBestX, ch) Then intBestX = x + dx
+        Next
+        Return intBestX
+    End Function
+
+    '' The title and the sources of vibration, at their RPM, in the diagram
+    Private Sub drawDiagramLabels(ByVal bmp As Bitmap)
+        Using g As Graphics = Graphics.FromImage(bmp), brText As New SolidBrush(Color.White), penComp As New Pen(Color.Gray)
+            penComp.DashStyle = Drawing2D.DashStyle.Dash
+            If cbShowDiagramTitle.Checked Then
+                Dim strTitle As String = If(IsViRAConnected, modelName, snapshotInfo(Math.Max(intPeakChannel, 0)).MODELNAME)
+                g.DrawString(strTitle, Font, brText, (bmp.Width - g.MeasureString(strTitle, Font).Width) / 2, 2)
+            End If
+            If cbShowComponentNames.Checked And IsViRAConnected Then
+                Dim comps() As CheckBox = {cbShowCompMain, cbShowCompTail, cbShowCompEngine, cbShowCompMisc}
+                Dim names() As Label = {lblCompA, lblCompB, lblCompC, lblCompD}
+                Dim rpms() As String = {strHeadRPM, strTailRPM, strEngineRPM, strMiscRPM}
+                For i As Integer = 0 To 3
+                    Dim dblRPM As Double
+                    If comps(i).Checked AndAlso Double.TryParse(rpms(i), dblRPM) AndAlso dblRPM > 0 Then
+                        Dim x As Integer = Frequency2DiagXValue(dblRPM / 60)
+                        g.DrawLine(penComp, x, 14, x, bmp.Height)
+                        g.DrawString(names(i).Text.TrimEnd(":"c), Font, brText, x + 2, 14 + 12 * i)
+                    End If
+                Next
+            End If
+        End Using
+    End Sub
+
+    '' Shows the values of the last frame
+    Private Sub showLiveValues()
+        lblPeakInfo.Text = generateFreqRPMMagInfo(PeakFrequency(1), PeakMagnitude(1))
+        lblTemperature.Text = unitTemperature.ToString("0.0") & "°C"
+        lblRMSLive.Text = RMS.ToString("0.00")
+        lblRMSAvg.Text = AverageRMS.ToString("0.00")
+        lblRMSMax.Text = MaxRMS.ToString("0.00")
+        lblRMSLive.BackColor = If(bolRMSAlert, Color.Red, Color.Transparent)
+        lblVibLiveHead.Text = strVibLiveHead
+        lblVibLiveTail.Text = strVibLiveTail
+        lblVibLiveEngine.Text = strVibLiveEngine
+        lblVibLiveMisc.Text = strVibLiveMisc
+        lblVibAvgHead.Text = strVibAvgHead
+        lblVibAvgTail.Text = strVibAvgTail
+        lblVibAvgEngine.Text = strVibAvgEngine
+        lblVibAvgMisc.Text = strVibAvgMisc
+        lblVibMaxHead.Text = strVibMaxHead
+        lblVibMaxTail.Text = strVibMaxTail
+        lblVibMaxEngine.Text = strVibMaxEngine
+        lblVibMaxMisc.Text = strVibMaxMisc
+        lblVibLiveRPMHead.Text = strHeadRPM.Trim
+        lblVibLiveRPMTail.Text = strTailRPM.Trim
+        lblVibLiveRPMEngine.Text = strEngineRPM.Trim
+        lblVibLiveRPMMisc.Text = strMiscRPM.Trim
+        lblRunState.Text = If(IsAnalyzedSystemIdle, "Leerlauf", "Läuft")
+        lblRunState.BackColor = If(IsAnalyzedSystemIdle, Color.Yellow, Color.Lime)
+        lblgForceMaxX.Text = strgForceXMax
+        lblgForceMaxY.Text = strgForceYMax
+        lblgforceMaxZ.Text = strgForceZMax
+        lblgForceMinX.Text = strgForceXMin
+        lblgForceMinY.Text = strgForceYMin
+        lblgForceMinZ.Text = strgForceZMin
+        If UseIntegrator Then
+            lblIntegratorState.Text = If(IsIntegratorFilled, 100, IntegratorCount * 100 \ MaxIntegratorDepth) & "%"
+        End If
+        tslblConnectionState.Text = strConnectionState
+    End Sub
+
+    Private Sub tmrSnapshotDiagram_Tick(sender As Object, e As EventArgs) Handles tmrSnapshotDiagram.Tick
+        If IsSnapshotMode And Not IsViRAConnected And HasSomethingChanged Then drawDiagram()
+    End Sub
+
+    '' Removes the axis labels that have to be redrawn, then draws them anew
+    Private Sub DrawXYAxisDiagramLegend()
+        If HasToUpdateXAxisLegend Then
+            For Each lbl As Label In XAxisLabels
+                Controls.Remove(lbl)
+                lbl.Dispose()
+            Next
+            XAxisLabels.Clear()
+        End If
+        If HasToUpdateYAxisLegend Then
+            For Each lbl As Label In YAxisLabels
+                Controls.Remove(lbl)
+                lbl.Dispose()
+            Next
+            YAxisLabels.Clear()
+        End If
+        DrawXYAxisLegendText()
+    End Sub
+
+#End Region
+
+#Region "Toolbar and Diagram Options"
+
+    Private Sub btnAutoZoom_Click(sender As Object, e As EventArgs) Handles btnAutoZoom.Click
+        IsAutoZoomModeActive = Not IsAutoZoomModeActive
+        btnAutoZoom.Image = If(IsAutoZoomModeActive, My.Resources.AUTOZOOM_ON, My.Resources.AUTOZOOM_OFF)
+        HasSomethingChanged = True
+    End Sub
+
+    Private Sub btnZoom_Click(sender As Object, e As EventArgs) Handles btnZoomIn.Click, btnZoomOut.Click
+        If IsAutoZoomModeActive Then btnAutoZoom_Click(Me, Nothing)
+        If sender Is btnZoomIn Then zoomin() Else zoomOut()
+    End Sub
+
+    Private Sub btnPause_Click(sender As Object, e As EventArgs) Handles btnPause.Click
+        IsHoldModeActive = Not IsHoldModeActive
+        btnPause.Image = If(IsHoldModeActive, My.Resources.PAUSE_ON, My.Resources.PAUSE_OFF)
+    End Sub
+
+    Private Sub btnLive_Click(sender As Object, e As EventArgs) Handles btnLive.Click
+        bolShowLive = Not bolShowLive
+        btnLive.Image = If(bolShowLive, My.Resources.LIVE_ON, My.Resources.LIVE_OFF)
+        HasSomethingChanged = True
+    End Sub
+
+    Private Sub btnMax_Click(sender As Object, e As EventArgs) Handles btnMax.Click
+        IsShowMaxMagnitudeModeActive = Not IsShowMaxMagnitudeModeActive
+        btnMax.Image = If(IsShowMaxMagnitudeModeActive, My.Resources.MAX_ON, My.Resources.MAX_OFF)
+        HasSomethingChanged = True
+    End Sub
+
+    Private Sub btnIntegrator_Click(sender As Object, e As EventArgs) Handles btnIntegrator.Click
+        UseIntegrator = Not UseIntegrator
+        btnIntegrator.Image = If(UseIntegrator, My.Resources.INTEGRATOR_ON, My.Resources.INTEGRATOR_OFF)
+        lblIntegratorState.Text = "0%"
+    End Sub
+
+    '' Kurz, Mittel, Normal, Lang: the number of frames the integrator holds; restarts it
+    Private Sub cbIntegrationTime_SelectedIndexChanged(sender As Object, e As EventArgs) Handles cbIntegrationTime.SelectedIndexChanged
+        IntegratorCount = 0
+        IsIntegratorFilled = False
+        MaxIntegratorDepth = New Integer() {10, 20, 40, 80}(cbIntegrationTime.SelectedIndex)
+        IntegratorFFTMagnitudes = New Double(MaxIntegratorDepth, 2048) {}
+        IntegratorFFTFrequencies = New Double(MaxIntegratorDepth, 2048) {}
+    End Sub
+
+    Private Sub btnHideOptions_Click(sender As Object, e As EventArgs) Handles btnHideOptions.Click
+        Dim tabCont As Control = Controls("tabCont")
+        tabCont.Visible = Not tabCont.Visible
+        Width += If(tabCont.Visible, tabCont.Width, -tabCont.Width)
+        btnHideOptions.Image = If(tabCont.Visible, My.Resources.MINIMIZE, My.Resources.MAXIMIZE)
+    End Sub
+
+    Private Sub btnScreenshot_Click(sender As Object, e As EventArgs) Handles btnScreenshot.Click
+        Dim bmp As Bitmap = Nothing
+        If generateSnapshotBitmap(bmp) Then Clipboard.SetImage(bmp)
+    End Sub
+
+    Private Sub btnSaveScreenshot_Click(sender As Object, e As EventArgs) Handles btnSaveScreenshot.Click
+        Dim bmp As Bitmap = Nothing
+        Using saveFd As New SaveFileDialog
+            saveFd.Filter = "PNG Bild (*.png)|*.png"
+            saveFd.Title = "Diagramm speichern"
+            If generateSnapshotBitmap(bmp) AndAlso saveFd.ShowDialog() = DialogResult.OK Then bmp.Save(saveFd.FileName, Imaging.ImageFormat.Png)
+        End Using
+    End Sub
+
+    Private Sub nudGridLines_ValueChanged(sender As Object, e As EventArgs) Handles nudGridLinesX.ValueChanged, nudGridLinesY.ValueChanged
+        NUM_GRID_X = nudGridLinesX.Value
+        NUM_GRID_Y = nudGridLinesY.Value
+        HasSomethingChanged = True
+    End Sub
+
+    '' The drawing reads these options, a change only has to redraw
+    Private Sub diagramOption_Changed(sender As Object, e As EventArgs) Handles cbShowHz.CheckedChanged, cbShowRPM.CheckedChanged, cbShowMeasDots.CheckedChanged,
+            cbUseDotLineStyle.CheckedChanged, cbUseSmoothing.CheckedChanged, cbShowDiagramTitle.CheckedChanged, cbSnapshotDetailAsLegend.CheckedChanged,
+            cbShowComponentNames.CheckedChanged, cbShowCompMain.CheckedChanged, cbShowCompTail.CheckedChanged, cbShowCompEngine.CheckedChanged,
+            cbShowCompMisc.CheckedChanged, cbShowViRAStyleMags.CheckedChanged, nudSnapRadius.ValueChanged,
+            cbChannel1.CheckedChanged, cbChannel2.CheckedChanged, cbChannel3.CheckedChanged, cbChannel4.CheckedChanged
+        If sender Is cbShowComponentNames Then setControls()
+        If sender Is cbShowViRAStyleMags Then HasToUpdateYAxisLegend = True
+        HasSomethingChanged = True
+    End Sub
+
+    Private Sub pbChannelColor_Click(sender As Object, e As EventArgs) Handles pbChannelColorLive.Click, pbChannelColor1.Click, pbChannelColor2.Click, pbChannelColor3.Click, pbChannelColor4.Click
+        colorDlg.Color = CType(sender, PictureBox).BackColor
+        If colorDlg.ShowDialog() = DialogResult.OK Then
+            CType(sender, PictureBox).BackColor = colorDlg.Color
+            updateChannelColors()
+        End If
+    End Sub
+
+    Private Sub btnResetColor_Click(sender As Object, e As EventArgs) Handles btnResetColor.Click
+        Dim boxes() As PictureBox = {pbChannelColorLive, pbChannelColor1, pbChannelColor2, pbChannelColor3, pbChannelColor4}
+        Dim names() As String = {"colLive", "colChannel1", "colChannel2", "colChannel3", "colChannel4"}
+        For i As Integer = 0 To 4
+            boxes(i).BackColor = New ColorConverter().ConvertFromInvariantString(My.Settings.Properties(names(i)).DefaultValue)
+        Next
+        updateChannelColors()
+    End Sub
+
+    '' The colour boxes into the diagram and the channel labels
+    Private Sub updateChannelColors()
+        Dim boxes() As PictureBox = {pbChannelColorLive, pbChannelColor1, pbChannelColor2, pbChannelColor3, pbChannelColor4}
+        Dim labels() As Label = {Nothing, lblChannel1, lblChannel2, lblChannel3, lblChannel4}
+        For i As Integer = 0 To 4
+            FFTDiagram._channelColor(i) = boxes(i).BackColor
+            If labels(i) IsNot Nothing Then labels(i).ForeColor = boxes(i).BackColor
+        Next
+        FFTDiagram.updateColors()
+        HasSomethingChanged = True
+    End Sub
+
+#End Region
 
 End Class

@@ -342,6 +342,8 @@ Partial Public Class FormMain
     ''' </summary>
     Private Sub nud_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles nudScopeMax.ValueChanged
         intScopeMax = nudScopeMax.Value
+        intScopeMaxFreq = If(bolUseHz, intScopeMax, intScopeMax / 60)
+        intScopeMaxRPM = If(bolUseHz, intScopeMax * 60, intScopeMax)
         HasToUpdateXAxisLegend = True
     End Sub
 
@@ -393,7 +395,7 @@ Partial Public Class FormMain
                 sendViRAcommand("tail=" & nudTailRatio.Text.ToString())
                 WaitUntilViRAHasProcessedCommands()
             End If
-            If nudRMSAlarm.Value <> rmsAlarm Then
+            If nudRMSAlarm.Value <> strRMSAlarm Then
                 sendViRAcommand("rmsAlarm=" & nudRMSAlarm.Text.ToString())
                 WaitUntilViRAHasProcessedCommands()
             End If
@@ -536,7 +538,7 @@ Partial Public Class FormMain
             nudMaxRPM.BackColor = Color.BurlyWood
         End If
     End Sub
-    Private Sub txbTailRatio_TextChanged(sender As Object, e As EventArgs)
+    Private Sub txbTailRatio_TextChanged(sender As Object, e As EventArgs) Handles txbVibMain.TextChanged, txbVibTail.TextChanged, txbVibEngine.TextChanged, txbVibMisc.TextChanged, txbVibIdle.TextChanged
         If (Not IsNewConfigFromViRA) And (IsGUILoaded) Then
             CType(sender, TextBox).BackColor = Color.BurlyWood
         End If
@@ -578,11 +580,11 @@ Partial Public Class FormMain
         dblmainLevelMax = 0
     End Sub
 
-    Private Sub cbAccelRange_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub cbAccelRange_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cbACCScale.SelectedIndexChanged, cbGYScale.SelectedIndexChanged, cbAxis.SelectedIndexChanged, cbRPMLimit.SelectedIndexChanged, cbModuleEmulation.SelectedIndexChanged
         CType(sender, ComboBox).BackColor = Color.BurlyWood
     End Sub
 
-    Private Sub cbSensorMode_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub cbSensorMode_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cbSensorMode.SelectedIndexChanged
         CType(sender, ComboBox).BackColor = Color.BurlyWood
         ' The scale selection only applies in ACC mode.
         If cbSensorMode.Text = "ACC" Then
@@ -633,5 +635,186 @@ Partial Public Class FormMain
         dblEngineLevelMax = 0
         dblMiscLevelMax = 0
     End Sub
+
+#Region "Texts"
+
+    '' leadingZero(7, 4) gives "0007"
+    Function leadingZero(ByVal value As Integer, ByVal digits As Integer) As String
+        Return value.ToString().PadLeft(digits, "0"c)
+    End Function
+
+    ''' <summary>
+    ''' A magnitude as ViRA level: a letter for the power of ten and a number up to 250, e.g. 1200
+    ''' gives "B120" (120 * 10^1).
+    ''' </summary>
+    Function genVibInfo(ByVal magnitude As Double) As String
+        Dim intPower As Integer = 0
+        While magnitude > 250 And intPower < 25
+            magnitude /= 10
+            intPower += 1
+        End While
+        Return Chr(Asc("A") + intPower) & leadingZero(CInt(Math.Floor(magnitude)), 3)
+    End Function
+
+    '' The magnitude as the y axis legend writes it (in thousands)
+    Function generateMagnitudeString(ByVal magnitude As Double, ByVal freq As Double) As String
+        Return (magnitude / 1000).ToString("#.#")
+    End Function
+
+    '' The peak and header texts of a channel, -1 resets them
+    Private Sub setLiveInfo(ByVal channel As Integer)
+        If channel = -1 Then
+            lblPeakInfo.Text = "-"
+            lblTemperature.Text = "-"
+            lblRMS.Text = "-"
+        Else
+            lblPeakInfo.Text = generateFreqRPMMagInfo(PeakFrequency(1), PeakMagnitude(1))
+            lblTemperature.Text = snapshotInfo(channel).TEMPERATURE & "°C"
+            lblRMS.Text = snapshotInfo(channel).RMS.ToString("0.00")
+        End If
+    End Sub
+
+    '' What was measured, fitting the 220 pixel channel label
+    Function generateSnapshotLblHeader(ByVal info As ViRASnapshot) As String
+        Return fitSnapshotLabel(info.MODELNAME & " - " & info.SESSION & " (" & info.MEASVARIANT & ")")
+    End Function
+
+    '' When and how it was measured, fitting the 220 pixel info label
+    Function generateSnapshotLblInfo(ByVal info As ViRASnapshot) As String
+        Return fitSnapshotLabel(info.TIMESTAMP & " RMS:" & info.RMS.ToString("0.00") & " " & info.TEMPERATURE & "°C " &
+                                info.RPMRANGE & "UpM " & info.MAINRATIO & "/" & info.TAILRATIO)
+    End Function
+
+    Private Function fitSnapshotLabel(ByVal strText As String) As String
+        While strText.Length > 4 AndAlso TextRenderer.MeasureText(strText, lblChannel1.Font).Width > lblChannel1.Width
+            strText = strText.Substring(0, strText.Length - 4) & "..."
+        End While
+        Return strText
+    End Function
+
+#End Region
+
+#Region "Snapshot Buttons"
+
+    Private Sub btnLoadSnapshot_Click(sender As Object, e As EventArgs) Handles btnLoadSnapshot1.Click, btnLoadSnapshot2.Click, btnLoadSnapshot3.Click, btnLoadSnapshot4.Click
+        Dim channel As Integer = Array.IndexOf(New Button() {btnLoadSnapshot1, btnLoadSnapshot2, btnLoadSnapshot3, btnLoadSnapshot4}, sender) + 1
+        If CType(sender, Button).Text = "Entfernen" Then
+            UnloadSnapshot(channel)
+        Else
+            LoadSnapshot(channel)
+        End If
+    End Sub
+
+    Private Sub btnRecord_Click(sender As Object, e As EventArgs) Handles btnRecord.Click
+        ActivateSnapShotAutomatic(Not bolSnapshotAutomatic)
+    End Sub
+
+    Private Sub FormMain_KeyDown(sender As Object, e As KeyEventArgs) Handles Me.KeyDown
+        If e.Control And e.KeyCode = Keys.S Then btnSnapshotSave.PerformClick()
+    End Sub
+
+    Private Sub btnOpenSnapshotDir_Click(sender As Object, e As EventArgs) Handles btnOpenSnapshotDir.Click
+        Try
+            Process.Start(txbSnapshotDirectory.Text)
+        Catch ex As Exception
+            MessageBox.Show("Das Snapshot Verzeichnis kann nicht geöffnet werden: " & CR & ex.Message, "Snapshot Verzeichnis", MessageBoxButtons.OK, MessageBoxIcon.Error)
+        End Try
+    End Sub
+
+#End Region
+
+#Region "Module Settings"
+
+    Private Sub nudSetting_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles nudMainRatio.ValueChanged, nudTailRatio.ValueChanged, nudRMSAlarm.ValueChanged,
+            nudAlarmHead.ValueChanged, nudAlarmTail.ValueChanged, nudAlarmEngine.ValueChanged, nudAlarmMisc.ValueChanged, nudMeanVal.ValueChanged
+        If (Not IsNewConfigFromViRA) And (IsGUILoaded) Then
+            CType(sender, Control).BackColor = Color.BurlyWood
+        End If
+    End Sub
+
+    '' Sends one setting as "key=value" when it differs from the module's value
+    Private Sub sendChangedSetting(ByVal strKey As String, ByVal strValue As String, ByVal strModuleValue As String)
+        If strValue <> strModuleValue Then
+            sendViRAcommand(strKey & "=" & strValue)
+            WaitUntilViRAHasProcessedCommands()
+        End If
+    End Sub
+
+    Private Sub btnModuleSettings_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSaveSensorConfig.Click, btnUpdateModuleConfiguration.Click, btnUpdateUseDi.Click
+        Try
+            disableGUI()
+            If sender Is btnSaveSensorConfig Then
+                sendChangedSetting("sens", cbSensorMode.Text, strSense)
+                sendChangedSetting("acc_scale", cbACCScale.Text, strACCScale)
+                sendChangedSetting("gy_scale", cbGYScale.Text, strGYScale)
+                sendChangedSetting("use_axis", cbAxis.Text, strAxis)
+                sendChangedSetting("rpm_max", cbRPMLimit.Text, strRPMMAx)
+            ElseIf sender Is btnUpdateModuleConfiguration Then
+                sendChangedSetting("emu", cbModuleEmulation.Text, strEmulationType)
+                sendChangedSetting("mean", nudMeanVal.Value.ToString(), strMeanValCount)
+            Else
+                sendChangedSetting("use_di", If(cbUseDI.Checked, "1", "0"), If(UseDelayedInit, "1", "0"))
+            End If
+            sendViRAcommand("conf")
+            clearColorIndicator()
+        Catch ex As Exception
+            MessageBox.Show("Fehler beim übertragen von Daten an ViRA:" & CR & ex.ToString(), "Datenübertragung ViRA", MessageBoxButtons.OK, MessageBoxIcon.Error)
+        Finally
+            enableGUI()
+        End Try
+    End Sub
+
+    '' The module plays the alarm tone set beside the button
+    Private Sub btnTestAlarm_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnTestAlarmHead.Click, btnTestAlarmTail.Click, btnTestAlarmEngine.Click, btnTestAlarmMisc.Click
+        Dim tones() As NumericUpDown = {nudAlarmHead, nudAlarmTail, nudAlarmEngine, nudAlarmMisc}
+        Dim buttons() As Button = {btnTestAlarmHead, btnTestAlarmTail, btnTestAlarmEngine, btnTestAlarmMisc}
+        sendViRAcommand("testalarm=" & tones(Array.IndexOf(buttons, sender)).Value.ToString())
+    End Sub
+
+    Private Sub btnResetGForce_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnResetGForce.Click
+        sendViRAcommand("resetgforce")
+    End Sub
+
+    Private Sub btnResetAvg_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnResetAvg.Click
+        AverageRMS = 0
+        sendViRAcommand("resetavg")
+    End Sub
+
+    Private Sub btnResetMax_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnResetMax.Click
+        MaxRMS = 0
+        sendViRAcommand("resetmax")
+    End Sub
+
+    '' Configures the module's HC-06 Bluetooth adapter and shows its answer
+    Private Sub btnAutoConfHC06_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnAutoConfHC06.Click
+        Try
+            disableGUI()
+            mtx.WaitOne()
+            SerialDataList.Clear()
+            mtx.ReleaseMutex()
+            sendViRAcommand("setbaud=" & cbBaudRate.Text & If(cbSetBTPin.Checked, "/" & txbPinCode.Text, ""))
+            WaitUntilViRAHasProcessedCommands()
+            mtx.WaitOne()
+            Dim strReply As String = String.Join(CR, SerialDataList.ToArray())
+            mtx.ReleaseMutex()
+            MessageBox.Show(strReply, "Automatische Konfiguration HC06", MessageBoxButtons.OK, MessageBoxIcon.Information)
+        Finally
+            enableGUI()
+        End Try
+    End Sub
+
+    '' Sends a licence file to unlock ViRA options; the module checks it
+    Private Sub btnLicense_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnLicense.Click
+        Using openFd As New OpenFileDialog
+            openFd.Title = "ViRA Lizenz-Datei"
+            If openFd.ShowDialog() <> DialogResult.OK Then Exit Sub
+            sendViRAcommand("options=" & File.ReadAllText(openFd.FileName).Trim)
+        End Using
+        WaitUntilViRAHasProcessedCommands()
+        sendViRAcommand("conf")
+        ViRATerminal.Show()
+    End Sub
+
+#End Region
 
 End Class

@@ -663,13 +663,14 @@ RebootOK:
                     .AppendLine(";SENSOR=" & strSense)
                     .AppendLine(";AXIS=" & cbAxis.Text)
                     ' "#.#" uses the current culture. For example, 23.46 becomes "23.5", while 0
-                    ' becomes an empty value. RMS below behaves the same way.
+                    ' becomes an empty value. RMS below uses "0.##", so 0 is written as "0" and
+                    ' the file can be loaded again.
                     .AppendLine(";TEMPERATURE=" & unitTemperature.ToString("#.#"))
                     .AppendLine(";SAMPLERATE=" & SAMPLE_RATE)
                     .AppendLine(";MAINRATIO=" & nudMainRatio.Value.ToString("#.##"))
                     .AppendLine(";TAILRATIO=" & nudTailRatio.Value.ToString("#.##"))
                     .AppendLine(";RPMRANGE=" & nudminRPM.Value.ToString & "-" & nudMaxRPM.Value.ToString)
-                    .AppendLine(";RMS=" & RMS.ToString("#.##"))
+                    .AppendLine(";RMS=" & RMS.ToString("0.##"))
                 End With
                 'And add data
 
@@ -715,5 +716,138 @@ RebootOK:
         End Try
 
     End Sub
+
+#Region "Snapshot Picture and Automatic"
+
+    '' The diagram as shown (header, grid and curves) as a new Bitmap
+    Private Function generateSnapshotBitmap(ByRef bmp As Bitmap) As Boolean
+        Try
+            bmp = New Bitmap(pbDiagram.Width, pbDiagramHeader.Height + pbDiagram.Height)
+            Using g As Graphics = Graphics.FromImage(bmp), brText As New SolidBrush(Color.White)
+                g.Clear(pbDiagramHeader.BackColor)
+                For Each lbl As Label In New Label() {lblPeakInfo, lblCursorInfo, lblRMS, lblTemperature}
+                    If lbl.Visible Then g.DrawString(lbl.Text, lbl.Font, brText, lbl.Left - pbDiagramHeader.Left, lbl.Top - pbDiagramHeader.Top)
+                Next
+                g.DrawImage(FFTDiagram.Image(), 0, pbDiagramHeader.Height)
+            End Using
+            Return True
+        Catch ex As Exception
+            MessageBox.Show("Fehler bei der Erstellung des Diagrammbildes: " & CR & ex.Message, "Screenshot", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Return False
+        End Try
+    End Function
+
+    '' Automatic snapshots every nudSnapshotInterval seconds while on (see DiagramLoopProc)
+    Public Sub ActivateSnapShotAutomatic(ByVal bolActive As Boolean)
+        bolSnapshotAutomatic = bolActive
+        dtNextAutomaticSnapshot = DateTime.Now.AddSeconds(nudSnapshotInterval.Value)
+        btnRecord.BackColor = If(bolActive, Color.Red, SystemColors.Control)
+    End Sub
+
+#End Region
+
+#Region "Firmware and Driver"
+
+    Private Sub txbFirmwareFile_TextChanged(sender As Object, e As EventArgs) Handles txbFirmwareFile.TextChanged
+        btnFirmwareUpdate.Enabled = txbFirmwareFile.Text <> ""
+    End Sub
+
+    '' Starts the serial driver installer shipped beside the program
+    Private Sub btnInstallDriver_Click(sender As Object, e As EventArgs) Handles btnInstallDriver.Click
+        Try
+            My.Computer.FileSystem.CurrentDirectory = Application.StartupPath
+            Dim DriverProcess As New Diagnostics.Process
+            DriverProcess.StartInfo.UseShellExecute = False
+            DriverProcess.StartInfo.FileName = "serial_install"
+            DriverProcess.Start()
+        Catch ex As Exception
+            MessageBox.Show("Die Treiberinstallation konnte nicht gestartet werden: " & CR & ex.Message, "Treiberinstallation", MessageBoxButtons.OK, MessageBoxIcon.Error)
+        End Try
+    End Sub
+
+#End Region
+
+#Region "Software Update"
+
+    ''' <summary>
+    ''' Reads the newest version from the update server (version.txt: version, setup file,
+    ''' firmware file) and offers to download both files when it is newer than AppVersion.
+    ''' </summary>
+    Private Sub checkUpdateAvailableWeb(ByVal silent As Boolean)
+        Dim strServer As String = My.Settings.UpdateServerURL
+        Dim astrVersion() As String
+        Using wc As New Net.WebClient
+            astrVersion = wc.DownloadString(strServer & "version.txt").Split(New Char() {ChrW(10), ChrW(13)}, StringSplitOptions.RemoveEmptyEntries)
+        End Using
+        If New Version(astrVersion(0).Trim) > New Version(AppVersion) Then
+            If MessageBox.Show("Eine neue Version der Analyse Software ist verfügbar: V" & astrVersion(0).Trim & CR & CR & "Soll sie mit der neuen Modul Firmware heruntergeladen werden?",
+                               "ViRA Update", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.Yes Then
+                Dim strFolder As String = Path.Combine(Application.LocalUserAppDataPath, "Update")
+                Directory.CreateDirectory(strFolder)
+                webClientTargetFileNameGUI = Path.Combine(strFolder, astrVersion(1).Trim)
+                webClientTargetFileNameFirmware = Path.Combine(strFolder, astrVersion(2).Trim)
+                IsGUIDownloadComplete = False
+                IsFirmwareDownloadComplete = False
+                IsRegularAppClose = False
+                FormDownload.Show()
+                FormDownload.lblDownloadSource.Text = "Download von: " & strServer
+                WebClientGUI.DownloadFileAsync(New Uri(strServer & astrVersion(1).Trim), webClientTargetFileNameGUI)
+                WebClientFirmware.DownloadFileAsync(New Uri(strServer & astrVersion(2).Trim), webClientTargetFileNameFirmware)
+            End If
+        ElseIf Not silent Then
+            MessageBox.Show("Die Analyse Software ist auf dem neuesten Stand (V" & AppVersion & ").", "ViRA Update", MessageBoxButtons.OK, MessageBoxIcon.Information)
+        End If
+    End Sub
+
+    Private Sub WebClient_DownloadProgressChanged(sender As Object, e As Net.DownloadProgressChangedEventArgs) Handles WebClientGUI.DownloadProgressChanged, WebClientFirmware.DownloadProgressChanged
+        If IsDownloadCanceled Then
+            WebClientGUI.CancelAsync()
+            WebClientFirmware.CancelAsync()
+        End If
+        FormDownload.lblInfo.Text = e.ProgressPercentage & "% (" & e.BytesReceived \ 1024 & " von " & e.TotalBytesToReceive \ 1024 & " kB)"
+    End Sub
+
+    Private Sub WebClient_DownloadFileCompleted(sender As Object, e As ComponentModel.AsyncCompletedEventArgs) Handles WebClientGUI.DownloadFileCompleted, WebClientFirmware.DownloadFileCompleted
+        If e.Cancelled Or IsDownloadCanceled Then Exit Sub
+        If e.Error IsNot Nothing Then
+            IsDownloadCanceled = True
+            IsRegularAppClose = True
+            FormDownload.Close()
+            MessageBox.Show("Fehler beim Download: " & CR & e.Error.Message, "ViRA Update", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Exit Sub
+        End If
+        If sender Is WebClientGUI Then IsGUIDownloadComplete = True Else IsFirmwareDownloadComplete = True
+        If IsGUIDownloadComplete And IsFirmwareDownloadComplete Then RaiseEvent DownloadFileCompleted(Me, e)
+    End Sub
+
+    Private Sub FormMain_DownloadFileCompleted(sender As Object, e As ComponentModel.AsyncCompletedEventArgs) Handles Me.DownloadFileCompleted
+        IsRegularAppClose = True
+        FormDownload.Close()
+        txbFirmwareFile.Text = webClientTargetFileNameFirmware
+        MessageBox.Show("Der Download ist abgeschlossen:" & CR & webClientTargetFileNameGUI & CR & webClientTargetFileNameFirmware & CR & CR &
+                        "Die Firmware kann im Reiter 'Setup' in das Modul übertragen werden.", "ViRA Update", MessageBoxButtons.OK, MessageBoxIcon.Information)
+    End Sub
+
+    Private Sub btnCheckUpdateGUI_Click(sender As Object, e As EventArgs) Handles btnCheckUpdateGUI.Click
+        Try
+            checkUpdateAvailableWeb(False)
+        Catch ex As Exception
+            MessageBox.Show("Fehler bei der Überprüfung auf Software-Update:" & CR & CR & ex.Message, "ViRA Update", MessageBoxButtons.OK, MessageBoxIcon.Error)
+        End Try
+    End Sub
+
+    Private Sub btnWebsite_Click(sender As Object, e As EventArgs) Handles btnWebsite.Click, btnWebsite2.Click
+        Try
+            Process.Start(My.Settings.WebsiteURL)
+        Catch ex As Exception
+            MessageBox.Show("Die Website kann nicht geöffnet werden: " & CR & ex.Message, "Website", MessageBoxButtons.OK, MessageBoxIcon.Error)
+        End Try
+    End Sub
+
+    Private Sub btnDOCViRA_Click(sender As Object, e As EventArgs) Handles btnDOCViRA.Click
+        FormDocViRA.Show()
+    End Sub
+
+#End Region
 
 End Class

@@ -1,0 +1,94 @@
+Imports System.Reflection
+Imports System.Threading
+
+' The program's forms run on one thread at a time under Mono.
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
+''' <summary>
+''' Reaches the program's private members the way the program itself uses them, starts the ViRA
+''' module stand-in (stubs/vira_module.py) and answers the program's message boxes.
+''' </summary>
+Public Module TestHelpers
+
+    Private Const Flags As BindingFlags = BindingFlags.Instance Or BindingFlags.Static Or BindingFlags.Public Or BindingFlags.NonPublic
+
+    Public Function GetField(obj As Object, name As String) As Object
+        Return obj.GetType().GetField(name, Flags).GetValue(obj)
+    End Function
+
+    Public Sub SetField(obj As Object, name As String, value As Object)
+        obj.GetType().GetField(name, Flags).SetValue(obj, value)
+    End Sub
+
+    Public Function Invoke(obj As Object, name As String, ParamArray args() As Object) As Object
+        Dim m As MethodInfo = obj.GetType().GetMethods(Flags).First(Function(x) x.Name = name AndAlso x.GetParameters().Length = args.Length)
+        Try
+            Return m.Invoke(obj, args)
+        Catch ex As TargetInvocationException
+            Throw ex.InnerException
+        End Try
+    End Function
+
+    ''' <summary>The control named name on the form (a WithEvents field of the designer).</summary>
+    Public Function Ctl(Of T)(frm As Object, name As String) As T
+        Return CType(frm.GetType().GetProperty(name, Flags).GetValue(frm), T)
+    End Function
+
+    ''' <summary>The repository's root, found upwards from the test assembly.</summary>
+    Public Function RepoRoot() As String
+        Dim dir As String = AppDomain.CurrentDomain.BaseDirectory
+        While Not Directory.Exists(Path.Combine(dir, "stubs"))
+            dir = Path.GetDirectoryName(dir.TrimEnd("/"c))
+        End While
+        Return dir
+    End Function
+
+    ''' <summary>FormMain as the program shows it, with the first-start question already answered.</summary>
+    Public Function NewMainForm() As ViRAGUI.FormMain
+        ViRAGUI.My.MySettings.Default.bolFirstStart = False
+        ViRAGUI.My.MySettings.Default.bolAutoCheckUpateOnStart = False
+        Dim frm As New ViRAGUI.FormMain()
+        frm.Show()
+        Application.DoEvents()
+        Return frm
+    End Function
+
+    ''' <summary>Pumps messages until done() holds or the time is up.</summary>
+    Public Function WaitFor(done As Func(Of Boolean), Optional seconds As Double = 10) As Boolean
+        Dim dtEnd As DateTime = DateTime.Now.AddSeconds(seconds)
+        While Not done() And DateTime.Now < dtEnd
+            Application.DoEvents()
+            Thread.Sleep(10)
+        End While
+        Return done()
+    End Function
+
+End Module
+
+''' <summary>
+''' The ViRA module stand-in on a pseudo-terminal reachable under LinkPath; the test process needs
+''' LD_PRELOAD=stubs/bin/libptyioctl.so, as the README's test command sets it.
+''' </summary>
+Public Class ViRAModule
+    Implements IDisposable
+
+    Public ReadOnly LinkPath As String
+    Private ReadOnly proc As Process
+
+    Public Sub New(Optional linkPath As String = Nothing)
+        Me.LinkPath = If(linkPath, Path.Combine(Path.GetTempPath(), "vira-" & Guid.NewGuid().ToString("N"), "ttyUSB0"))
+        proc = Process.Start(New ProcessStartInfo("python3", """" & Path.Combine(RepoRoot(), "stubs", "vira_module.py") & """ """ & Me.LinkPath & """") With {.UseShellExecute = False})
+        Dim dtEnd As DateTime = DateTime.Now.AddSeconds(10)
+        While Not File.Exists(Me.LinkPath) And DateTime.Now < dtEnd
+            Thread.Sleep(50)
+        End While
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        If Not proc.HasExited Then
+            Process.Start("kill", proc.Id.ToString()).WaitForExit()
+            proc.WaitForExit(5000)
+        End If
+    End Sub
+
+End Class
