@@ -92,3 +92,43 @@ Public Class ViRAModule
     End Sub
 
 End Class
+
+''' <summary>
+''' Answers the program's modal dialogs while it lives: each answer is the text of the button to
+''' press in a message box, or a file path that is typed into a file dialog before "Open" or
+''' "Save" is pressed. Without an answer left, a message box gets "OK", else "No". Messages
+''' holds each message box's caption and text.
+''' </summary>
+Public Class DialogAnswerer
+    Implements IDisposable
+
+    Public ReadOnly Messages As New List(Of String)
+    Private ReadOnly answers As Queue(Of String)
+    Private ReadOnly answered As New HashSet(Of Form)
+    Private WithEvents tmr As New Windows.Forms.Timer With {.Interval = 100}
+
+    Public Sub New(ParamArray answers() As String)
+        Me.answers = New Queue(Of String)(answers)
+        tmr.Start()
+    End Sub
+
+    Private Sub tmr_Tick(sender As Object, e As EventArgs) Handles tmr.Tick
+        For Each frm As Form In Application.OpenForms.Cast(Of Form)().Where(Function(f) f.Modal And Not answered.Contains(f)).ToList()
+            answered.Add(frm)
+            Dim buttons = frm.Controls.OfType(Of Button)().ToList()
+            If frm.GetType().Name = "MessageBoxForm" Then
+                Messages.Add(frm.Text & ": " & CStr(GetField(frm, "msgbox_text")))
+                Dim answer As String = If(answers.Count > 0, answers.Dequeue(), If(buttons.Any(Function(b) b.Text = "OK"), "OK", "No"))
+                buttons.First(Function(b) b.Text = answer).PerformClick()
+            ElseIf frm.GetType().Name = "DialogForm" Then
+                frm.Controls.OfType(Of ComboBox)().ElementAt(1).Text = answers.Dequeue() ' the file name box
+                buttons.First(Function(b) b.Text = "Open" Or b.Text = "Save").PerformClick()
+            End If
+        Next
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        tmr.Dispose()
+    End Sub
+
+End Class
