@@ -118,7 +118,7 @@ Public Class FormDocViRA
 
     End Sub
 
-    Private Sub cbCategorie_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cbCategorie.TextChanged
+    Private Sub cbCategorie_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cbCategorie.TextChanged, cbCategorie.SelectedIndexChanged
 
 
 
@@ -139,7 +139,7 @@ Public Class FormDocViRA
 
     End Sub
 
-    Private Sub cbDescription_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cbDescription.TextChanged
+    Private Sub cbDescription_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cbDescription.TextChanged, cbDescription.SelectedIndexChanged
         updateCSNavigation()
     End Sub
 End Class

@@ -1197,10 +1197,12 @@ Partial Public Class FormMain
     '' The colour boxes into the diagram and the channel labels
     Private Sub updateChannelColors()
         Dim boxes() As PictureBox = {pbChannelColorLive, pbChannelColor1, pbChannelColor2, pbChannelColor3, pbChannelColor4}
-        Dim labels() As Label = {Nothing, lblChannel1, lblChannel2, lblChannel3, lblChannel4}
+        Dim labels() As Label = {lblChannel1, lblChannel2, lblChannel3, lblChannel4, lblSnapshotInfo1, lblSnapshotInfo2, lblSnapshotInfo3, lblSnapshotInfo4}
         For i As Integer = 0 To 4
             FFTDiagram._channelColor(i) = boxes(i).BackColor
-            If labels(i) IsNot Nothing Then labels(i).ForeColor = boxes(i).BackColor
+        Next
+        For i As Integer = 0 To 7
+            labels(i).ForeColor = boxes(i Mod 4 + 1).BackColor
         Next
         FFTDiagram.updateColors()
         HasSomethingChanged = True
