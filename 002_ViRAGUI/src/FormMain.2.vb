@@ -515,6 +515,8 @@ Partial Public Class FormMain
                             SerialCommandsToCheck = SerialCommandsToSend(0)
 
                             SerialPortViRA.Write(SerialCommandsToCheck)
+                            ' The reply of the previous command must not end this command's wait.
+                            cmd = ""
 
                             ' A "conf" command is not removed in this branch. It falls through to
                             ' the final Else below, where cmd already holds "[DONE]", so that wait

@@ -710,7 +710,7 @@ Partial Public Class FormMain
     End Sub
 
     Private Sub FormMain_KeyDown(sender As Object, e As KeyEventArgs) Handles Me.KeyDown
-        If e.Control And e.KeyCode = Keys.S Then btnSnapshotSave.PerformClick()
+        If e.Control And e.KeyCode = Keys.S And btnSnapshotSave.Enabled Then btnSnapshotSave_Click(btnSnapshotSave, EventArgs.Empty)
     End Sub
 
     Private Sub btnOpenSnapshotDir_Click(sender As Object, e As EventArgs) Handles btnOpenSnapshotDir.Click
@@ -810,7 +810,6 @@ Partial Public Class FormMain
             If openFd.ShowDialog() <> DialogResult.OK Then Exit Sub
             sendViRAcommand("options=" & File.ReadAllText(openFd.FileName).Trim)
         End Using
-        WaitUntilViRAHasProcessedCommands()
         sendViRAcommand("conf")
         ViRATerminal.Show()
     End Sub

@@ -565,8 +565,8 @@ RebootOK:
                                    "Soll der aktuelle Modellname '" &
                                    My.Computer.FileSystem.SpecialDirectories.MyDocuments & "\" & modelName & "' als Verzeichnisname verwendet werden?",
                                    strMessageCaption, MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.Yes Then
-                    ' The placeholder stays in the text box and is replaced only when the file
-                    ' name is built.
+                    ' The placeholder stays in the text box and is replaced by the model name
+                    ' where the directory is checked and the file name is built.
                     txbSnapshotDirectory.Text = My.Computer.FileSystem.SpecialDirectories.MyDocuments & "\" & "%ModelName%"
                 Else
                     boolEnableAutomatic = True 'Automatic enabling in any case
@@ -599,11 +599,11 @@ RebootOK:
             End If
 
             'If not existing create directory
-            If Not Directory.Exists(txbSnapshotDirectory.Text) Then
+            If Not Directory.Exists(txbSnapshotDirectory.Text.Replace("%ModelName%", modelName)) Then
                 If MessageBox.Show("Das angegebene Snapshot Verzeichnis existiert nicht. Soll es angelegt werden?",
                                    "Snapshot Verzeichnis erstellen",
                                    MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.Yes Then
-                    Directory.CreateDirectory(txbSnapshotDirectory.Text)
+                    Directory.CreateDirectory(txbSnapshotDirectory.Text.Replace("%ModelName%", modelName))
                 Else
                     boolEnableAutomatic = True 'Automatic enabling in any case
                     Exit Sub

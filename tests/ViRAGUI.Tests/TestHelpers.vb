@@ -132,3 +132,70 @@ Public Class DialogAnswerer
     End Sub
 
 End Class
+
+''' <summary>
+''' A session with the ViRA module as the user runs it: the start button connects and the program's
+''' display loop runs inside this thread's message pumping.
+''' </summary>
+Public Module SessionHelpers
+
+    ''' <summary>
+    ''' Selects port, connects with btnStart, runs the steps one after another from a timer inside
+    ''' the display loop (a step is done when it returns True; it must not wait itself), then
+    ''' disconnects with btnStart. True when every step was done before the time was up.
+    ''' </summary>
+    Public Function RunSession(frm As ViRAGUI.FormMain, port As String, seconds As Double, ParamArray steps() As Func(Of Boolean)) As Boolean
+        Dim cb = Ctl(Of ComboBox)(frm, "cbCOMPorts")
+        If Not cb.Items.Contains(port) Then cb.Items.Add(port)
+        cb.Text = port
+        ViRAGUI.My.MyProject.Forms.ViRATerminal.lbTerminal.Items.Clear()
+        Dim state = Ctl(Of ToolStripStatusLabel)(frm, "tslblConnectionState")
+        Dim i As Integer = 0, busy As Boolean = False, ended As Boolean = False
+        Dim failure As Exception = Nothing
+        Dim dtEnd As DateTime = DateTime.Now.AddSeconds(seconds)
+        Dim tmr As New Windows.Forms.Timer With {.Interval = 50}
+        AddHandler tmr.Tick,
+            Sub()
+                ' the steps begin once the display loop runs (it shows the connection state)
+                If busy Or (i = 0 And Not state.Text.StartsWith("Verbunden mit ViRA") And frm.IsViRAConnected And DateTime.Now < dtEnd) Then Return
+                busy = True
+                Try
+                    While i < steps.Length AndAlso frm.IsViRAConnected AndAlso steps(i)()
+                        i += 1
+                    End While
+                Catch ex As Exception
+                    failure = ex
+                End Try
+                If i = steps.Length Or failure IsNot Nothing Or DateTime.Now > dtEnd Or Not frm.IsViRAConnected Then
+                    ' should the start button ignore the click (it does until the display loop runs), the next tick clicks again
+                    If frm.IsViRAConnected Then Press(frm, "btnStart")
+                    If Not frm.IsViRAConnected Then tmr.Stop()
+                End If
+                busy = False
+            End Sub
+        frm.BeginInvoke(New Action(
+            Sub()
+                tmr.Start()
+                Try
+                    Press(frm, "btnStart")
+                Finally
+                    ended = True
+                End Try
+            End Sub))
+        WaitFor(Function() ended, seconds + 15)
+        tmr.Dispose()
+        If failure IsNot Nothing Then Throw New Exception("A session step failed", failure)
+        Return i = steps.Length
+    End Function
+
+    ''' <summary>Clicks the button named name as the user does, also where its tab is not shown.</summary>
+    Public Sub Press(frm As Object, name As String)
+        Invoke(Ctl(Of Button)(frm, name), "OnClick", EventArgs.Empty)
+    End Sub
+
+    ''' <summary>The commands the program has sent in this session, as its terminal lists them ("[KEY=VALUE]").</summary>
+    Public Function SentSettings() As List(Of String)
+        Return ViRAGUI.My.MyProject.Forms.ViRATerminal.lbTerminal.Items.Cast(Of Object)().Select(Function(x) CStr(x)).Where(Function(x) x.StartsWith("[") And x.EndsWith("]") And x.Contains("=")).ToList()
+    End Function
+
+End Module

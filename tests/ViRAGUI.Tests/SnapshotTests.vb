@@ -1,0 +1,185 @@
+Imports ViRAGUI
+
+''' <summary>Snapshots (.vir): save, load into channel 1, remove, automatic, Ctrl+S.</summary>
+Public Class SnapshotTests
+    Implements IDisposable
+
+    Private ReadOnly dir As String = Path.Combine(Path.GetTempPath(), "vira-snap-" & Guid.NewGuid().ToString("N"))
+    Private ReadOnly frm As FormMain
+    Private ReadOnly freqs(2048) As Double
+    Private ReadOnly mags(2048) As Integer
+
+    ''' <summary>FormMain holding a spectrum as if measured, the Snapshot tab shown, saving enabled as while connected.</summary>
+    Public Sub New()
+        Directory.CreateDirectory(dir)
+        frm = NewMainForm()
+        For i As Integer = 0 To 1023
+            freqs(i) = i * 2
+            mags(i) = (i * 37) Mod 5000
+        Next
+        SetField(frm, "FFTFrequencies", freqs.Clone())
+        frm.FFTMagnitudes = CType(mags.Clone(), Integer())
+        frm.modelName = "Heli"
+        frm.RMS = 1.25
+        SetField(frm, "unitTemperature", 23.0)
+        Ctl(Of TextBox)(frm, "txbSnapshotDirectory").Text = dir
+        Ctl(Of TextBox)(frm, "txbSnapshotSession").Text = "Flug"
+        Ctl(Of TextBox)(frm, "txbSnapshotVariant").Text = "A"
+        Dim tabs = CType(frm.Controls("tabCont"), TabControl)
+        tabs.SelectedTab = tabs.TabPages.Cast(Of TabPage)().First(Function(p) p.Text = "Snapshot")
+        Ctl(Of Button)(frm, "btnSnapshotSave").Enabled = True
+        Ctl(Of Button)(frm, "btnRecord").Enabled = True
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        frm.Close()
+        Directory.Delete(dir, True)
+    End Sub
+
+    Private Function Save(ParamArray answers() As String) As List(Of String)
+        Using dlg As New DialogAnswerer(answers)
+            Ctl(Of Button)(frm, "btnSnapshotSave").PerformClick()
+            Return dlg.Messages
+        End Using
+    End Function
+
+    ''' <summary>Clicks btnLoadSnapshot1 (or of channel), answering an open dialog with file; returns the messages.</summary>
+    Private Function ClickLoad1(Optional file As String = Nothing, Optional channel As Integer = 1) As List(Of String)
+        Using dlg As New DialogAnswerer(If(file Is Nothing, New String() {}, New String() {file}))
+            Ctl(Of Button)(frm, "btnLoadSnapshot" & channel).PerformClick()
+            Return dlg.Messages
+        End Using
+    End Function
+
+    Private Function Info1() As Object
+        Return CType(GetField(frm, "snapshotInfo"), Array).GetValue(1)
+    End Function
+
+    Private Function Diagram() As peanDiagram
+        Return CType(GetField(frm, "FFTDiagram"), peanDiagram)
+    End Function
+
+    <Fact>
+    Public Sub SavedSnapshotLoadsBackIntoChannel1AndIsRemovedAgain()
+        Dim saved = Save("OK")
+        Dim file = Path.Combine(dir, "flug_a.vir")
+        Assert.Contains(saved, Function(m) m.Contains("Snapshot wurde gespeichert") And m.Contains(file))
+
+        Assert.Empty(ClickLoad1(file))
+        For i As Integer = 0 To 1023
+            Assert.Equal(mags(i), frm.ChannelMagnitudes(1, i))
+            Assert.Equal(freqs(i), frm.ChannelFreqs(1, i))
+        Next
+        Dim info = Info1()
+        Assert.Equal(New String() {"Heli", "Flug", "A", "23"}, New String() {info.MODELNAME, info.SESSION, info.MEASVARIANT, info.TEMPERATURE})
+        Assert.Equal(1.25, CDbl(info.RMS))
+        Assert.Equal("Heli - Flug (A)", Ctl(Of Label)(frm, "lblChannel1").Text)
+        Assert.StartsWith(info.TIMESTAMP & " RMS:1.25", Ctl(Of Label)(frm, "lblSnapshotInfo1").Text)
+        Assert.Equal("Entfernen", Ctl(Of Button)(frm, "btnLoadSnapshot1").Text)
+        Assert.True(Diagram().IsChannelActive(1))
+
+        ClickLoad1()
+        Assert.Equal("Laden", Ctl(Of Button)(frm, "btnLoadSnapshot1").Text)
+        Assert.Equal("-", Ctl(Of Label)(frm, "lblChannel1").Text)
+        Assert.False(Diagram().IsChannelActive(1))
+    End Sub
+
+    <Fact>
+    Public Sub EmptyVariantAnsweredYesNumbersTheFilesFrom0000()
+        Ctl(Of TextBox)(frm, "txbSnapshotVariant").Text = ""
+        Save("Yes", "OK")
+        Save("OK")
+        Assert.True(File.Exists(Path.Combine(dir, "flug_0000.vir")))
+        Assert.Contains(";VARIANT=0001", File.ReadAllLines(Path.Combine(dir, "flug_0001.vir")))
+    End Sub
+
+    <Fact>
+    Public Sub ScreenshotOptionWritesThePngBesideTheSnapshot()
+        Ctl(Of CheckBox)(frm, "cbTakeScreenshot").Checked = True
+        Save("OK")
+        Using png As Image = Image.FromFile(Path.Combine(dir, "flug_a.png"))
+            Dim pb = Ctl(Of PictureBox)(frm, "pbDiagram")
+            Assert.Equal(New Size(pb.Width, Ctl(Of PictureBox)(frm, "pbDiagramHeader").Height + pb.Height), png.Size)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub SnapshotSavedWhileRmsIsZeroLoadsAgain()
+        frm.RMS = 0
+        Save("OK")
+        Assert.Empty(ClickLoad1(Path.Combine(dir, "flug_a.vir")))
+        Assert.Equal(0.0, CDbl(Info1().RMS))
+        Assert.Equal("Entfernen", Ctl(Of Button)(frm, "btnLoadSnapshot1").Text)
+    End Sub
+
+    <Fact>
+    Public Sub ParserMatchesKeysByPrefixSkipsCommentsAndStopsAtFreq()
+        Dim file = Path.Combine(dir, "hand.vir")
+        IO.File.WriteAllLines(file, {";MODEL=Jet", ";SESSIONNAME=Platz", ";SENSOR=ACC", ";TEMPERATURE=21C", "0;100;5", "0;200;7", ";FREQ", "0;300;9"})
+        Assert.Empty(ClickLoad1(file))
+        Dim info = Info1()
+        Assert.Equal(New String() {"Jet", "Platz", "21"}, New String() {info.MODELNAME, info.SESSION, info.TEMPERATURE})
+        Assert.Equal(New Integer() {5, 7, 0}, New Integer() {frm.ChannelMagnitudes(1, 0), frm.ChannelMagnitudes(1, 1), frm.ChannelMagnitudes(1, 2)})
+    End Sub
+
+    <Fact>
+    Public Sub EmptyDirectoryAnsweredYesSavesIntoAFolderNamedAfterTheModel()
+        Dim docs As String = FileIO.SpecialDirectories.MyDocuments
+        frm.modelName = "ViraTest" & Guid.NewGuid().ToString("N")
+        Ctl(Of TextBox)(frm, "txbSnapshotDirectory").Text = ""
+        Try
+            Dim messages = Save("Yes", "Yes", "OK") ' the model's folder, create it, saved
+            Assert.True(File.Exists(Path.Combine(docs, frm.modelName, "flug_a.vir")), String.Join(vbLf, messages))
+        Finally
+            If Directory.Exists(Path.Combine(docs, frm.modelName)) Then Directory.Delete(Path.Combine(docs, frm.modelName), True)
+            Dim placeholder As String = Path.Combine(docs, "%ModelName%")
+            If Directory.Exists(placeholder) AndAlso Not Directory.EnumerateFileSystemEntries(placeholder).Any() Then Directory.Delete(placeholder)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub BadDataLineIsRefusedNamingItsLineIndex()
+        Dim file = Path.Combine(dir, "bad.vir")
+        IO.File.WriteAllLines(file, {";MODEL=Jet", "0;100;5", "0;abc;7"})
+        Dim messages = ClickLoad1(file)
+        Assert.Contains(messages, Function(m) m.StartsWith("Snapshot Verarbeitung:") And m.Contains("Zeile 2"))
+        Assert.Equal("Laden", Ctl(Of Button)(frm, "btnLoadSnapshot1").Text)
+        Assert.False(Diagram().IsChannelActive(1))
+    End Sub
+
+    <Fact>
+    Public Sub AutomaticModeSavesSilentlyOverwritingAndStopsWhenTheUserCancels()
+        Dim record = Ctl(Of Button)(frm, "btnRecord")
+        record.PerformClick()
+        Assert.True(frm.bolSnapshotAutomatic)
+        Assert.Equal(Color.Red, record.BackColor)
+
+        Assert.Empty(Save())
+        Assert.Empty(Save()) ' the same file again: no overwrite question, no confirmation
+        Assert.True(File.Exists(Path.Combine(dir, "flug_a.vir")))
+
+        Ctl(Of TextBox)(frm, "txbSnapshotSession").Text = ""
+        Save("No") ' no session name: the user declines the model name
+        Assert.False(frm.bolSnapshotAutomatic)
+        Assert.NotEqual(Color.Red, record.BackColor)
+    End Sub
+
+    <Fact>
+    Public Sub CtrlSSavesWhileTheSaveButtonIsEnabledWhicheverTabIsShown()
+        Dim ctrlS As New KeyEventArgs(Keys.Control Or Keys.S)
+        CType(frm.Controls("tabCont"), TabControl).SelectedIndex = 0
+        Ctl(Of Button)(frm, "btnSnapshotSave").Enabled = False
+        Using New DialogAnswerer("OK")
+            Invoke(frm, "FormMain_KeyDown", frm, ctrlS)
+        End Using
+        Assert.False(File.Exists(Path.Combine(dir, "flug_a.vir")))
+
+        Ctl(Of Button)(frm, "btnSnapshotSave").Enabled = True
+        Using dlg As New DialogAnswerer("OK")
+            Invoke(frm, "FormMain_KeyDown", frm, ctrlS)
+            Assert.Contains(dlg.Messages, Function(m) m.Contains("Snapshot wurde gespeichert"))
+        End Using
+        Assert.True(File.Exists(Path.Combine(dir, "flug_a.vir")))
+    End Sub
+
+End Class
