@@ -104,6 +104,7 @@ Public Class DialogAnswerer
 
     Public ReadOnly Messages As New List(Of String)
     Private ReadOnly answers As Queue(Of String)
+    Private ReadOnly seen As New HashSet(Of Form)
     Private ReadOnly answered As New HashSet(Of Form)
     Private WithEvents tmr As New Windows.Forms.Timer With {.Interval = 100}
 
@@ -114,6 +115,8 @@ Public Class DialogAnswerer
 
     Private Sub tmr_Tick(sender As Object, e As EventArgs) Handles tmr.Tick
         For Each frm As Form In Application.OpenForms.Cast(Of Form)().Where(Function(f) f.Modal And Not answered.Contains(f)).ToList()
+            ' answered on the tick after it appears, so the test's other timers see the state it shows
+            If seen.Add(frm) Then Continue For
             answered.Add(frm)
             Dim buttons = frm.Controls.OfType(Of Button)().ToList()
             If frm.GetType().Name = "MessageBoxForm" Then
