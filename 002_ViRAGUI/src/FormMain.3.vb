@@ -886,8 +886,8 @@ Partial Public Class FormMain
     Private Sub DiagramLoopProc()
         While IsViRAConnected
             If IsNewConfigFromViRA Then showModuleConfiguration()
+            If IsFFTComplete Then showLiveValues()
             If IsFFTComplete Or HasSomethingChanged Then drawDiagram()
-            showLiveValues()
             updateTerminalBox()
             If bolSnapshotAutomatic AndAlso DateTime.Now >= dtNextAutomaticSnapshot Then
                 dtNextAutomaticSnapshot = DateTime.Now.AddSeconds(nudSnapshotInterval.Value)
@@ -1031,7 +1031,7 @@ Partial Public Class FormMain
         End Using
     End Sub
 
-    '' Shows the values of the last frame
+    '' Shows the values of the last frame (once per frame)
     Private Sub showLiveValues()
         lblPeakInfo.Text = generateFreqRPMMagInfo(PeakFrequency(1), PeakMagnitude(1))
         lblTemperature.Text = unitTemperature.ToString("0.0") & "°C"
