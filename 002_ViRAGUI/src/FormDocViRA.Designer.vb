@@ -48,7 +48,7 @@ Partial Class FormDocViRA
         '
         'txbDescriptionDetailed
         '
-        Me.txbDescriptionDetailed.BackColor = System.Drawing.SystemColors.ActiveCaptionText
+        Me.txbDescriptionDetailed.BackColor = System.Drawing.Color.Black
         Me.txbDescriptionDetailed.ForeColor = System.Drawing.Color.White
         Me.txbDescriptionDetailed.Location = New System.Drawing.Point(12, 169)
         Me.txbDescriptionDetailed.Multiline = True
@@ -70,7 +70,7 @@ Partial Class FormDocViRA
         '
         'txbReason
         '
-        Me.txbReason.BackColor = System.Drawing.SystemColors.ActiveCaptionText
+        Me.txbReason.BackColor = System.Drawing.Color.Black
         Me.txbReason.ForeColor = System.Drawing.Color.DarkOrange
         Me.txbReason.Location = New System.Drawing.Point(12, 289)
         Me.txbReason.Multiline = True
@@ -92,7 +92,7 @@ Partial Class FormDocViRA
         '
         'txbSolution
         '
-        Me.txbSolution.BackColor = System.Drawing.SystemColors.ActiveCaptionText
+        Me.txbSolution.BackColor = System.Drawing.Color.Black
         Me.txbSolution.ForeColor = System.Drawing.Color.Yellow
         Me.txbSolution.Location = New System.Drawing.Point(15, 420)
         Me.txbSolution.Multiline = True

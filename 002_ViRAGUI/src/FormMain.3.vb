@@ -409,6 +409,7 @@ Partial Public Class FormMain
                 Dim myMySettings As My.MySettings = My.MySettings.Default
                 txbSnapshotDirectory.Text = myMySettings.strSnapshotDirectory
                 txbSnapshotSession.Text = myMySettings.strSnapshotSession
+                txbSnapshotVariant.Text = myMySettings.strSnapshotVariant
                 If myMySettings.strCOMPort <> "" Then
 
                     ' The saved port is restored only if it is still among the ports listed by
@@ -427,6 +428,7 @@ Partial Public Class FormMain
                 nudGridLinesY.Value = myMySettings.NUM_GRID_Y
                 IsAutoZoomModeActive = True
                 cbShowHz.Checked = myMySettings.bolShowHz
+                cbShowRPM.Checked = myMySettings.bolShowRPM
                 cbShowViRAStyleMags.Checked = myMySettings.bolShowViRAStyleMags
                 cbTakeScreenshot.Checked = myMySettings.bolTakeScreenshot
                 cbSnapshotDetailAsLegend.Checked = myMySettings.bolSnapshotDetailAsLegend
@@ -529,6 +531,13 @@ Partial Public Class FormMain
 
 
     Private Sub FormMain_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
+        ' A close inside the display loop's DoEvents would end the window but not the program
+        If IsViRAConnected Then
+            IsCloseRequested = True
+            IsViRAConnected = False
+            e.Cancel = True
+            Exit Sub
+        End If
         IsViRAConnected = False
         IsSnapshotMode = False
 
@@ -644,11 +653,10 @@ Partial Public Class FormMain
             MouseX = e.X
             Dim dblCursorFreq As Double = DiagXValueToFrequency(MouseX)
 
-            ' While intPeakChannel is -1 the cursor info label keeps its previous text.
-            If intPeakChannel <> -1 Then
-                Dim strPeakInfo As String = "+: " & generateFreqRPMMagInfo(dblCursorFreq, FFTDiagram.getDiagramValueAtX(e.X, 0))
-                lblCursorInfo.Text = strPeakInfo
-            End If
+            ' The value of the curve under the cursor: live while connected, else the snapshot channel
+            Dim ch As Integer = If(IsViRAConnected, 0, Math.Max(intPeakChannel, 0))
+            Dim strPeakInfo As String = "+: " & generateFreqRPMMagInfo(dblCursorFreq, FFTDiagram.getDiagramValueAtX(e.X, ch))
+            lblCursorInfo.Text = strPeakInfo
             HasSomethingChanged = True
         End If
     End Sub
@@ -882,6 +890,9 @@ Partial Public Class FormMain
     '' When the next automatic snapshot is due
     Private dtNextAutomaticSnapshot As DateTime
 
+    '' Set when the window is closed while connected; the display loop ends first, then closes it
+    Private IsCloseRequested As Boolean = False
+
     '' Runs on the UI thread while connected to ViRA and shows what SerialHandler receives
     Private Sub DiagramLoopProc()
         While IsViRAConnected
@@ -896,6 +907,7 @@ Partial Public Class FormMain
             Application.DoEvents()
             Threading.Thread.Sleep(20)
         End While
+        If IsCloseRequested Then BeginInvoke(New Action(AddressOf Close))
         setControls()
     End Sub
 
@@ -966,7 +978,7 @@ Partial Public Class FormMain
         FFTDiagram.SetChannelActive(0, IsViRAConnected And bolShowLive)
         Dim cbChannels() As CheckBox = {cbChannel1, cbChannel2, cbChannel3, cbChannel4}
         For ch As Integer = 1 To 4
-            FFTDiagram.SetChannelActive(ch, cbChannels(ch - 1).Checked)
+            FFTDiagram._bolChannelVisible(ch) = cbChannels(ch - 1).Checked
             FFTDiagram.setChannelName(ch, If(cbSnapshotDetailAsLegend.Checked, generateSnapshotLblHeader(snapshotInfo(ch)), "Kanal " & ch))
         Next
         If IsAutoZoomModeActive Then

@@ -227,7 +227,7 @@ Partial Public Class FormMain
             btnSnapshots(channel - 1).Text = "Entfernen"
             Return True
         Catch ex As Exception
-            ' Clears snapshot mode for the whole form, even if other channels still hold data.
+            ' Clears snapshot mode; the Finally block sets it again while other channels hold data.
             IsSnapshotMode = False
             MessageBox.Show("Fehler bei der Verarbeitung von Snapshot Daten in Zeile " & lineCounter.ToString() & ": " & CR & ex.Message, "Snapshot Verarbeitung", MessageBoxButtons.OK, MessageBoxIcon.Error)
             setControls()
@@ -240,12 +240,18 @@ Partial Public Class FormMain
 
     Sub checkSnapshotDataInUse()
         Try
-            ' Stops at the first active channel. Exceptions from the diagram are ignored.
+            ' IsSnapshotMode tells whether a snapshot channel still holds data; offline the controls
+            ' and the diagram follow at once. Exceptions from the diagram are ignored.
+            IsSnapshotMode = False
             For chkchn As Int32 = 1 To 4
                 If FFTDiagram.IsChannelActive(chkchn) Then
-                    Exit Sub
+                    IsSnapshotMode = True
                 End If
             Next
+            If Not IsViRAConnected Then
+                setControls()
+                drawDiagram()
+            End If
 
         Catch ex As Exception
 

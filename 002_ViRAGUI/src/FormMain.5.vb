@@ -599,11 +599,11 @@ RebootOK:
             End If
 
             'If not existing create directory
-            If Not Directory.Exists(txbSnapshotDirectory.Text.Replace("%ModelName%", modelName)) Then
+            If Not Directory.Exists(Replace(txbSnapshotDirectory.Text, "%ModelName%", modelName, Compare:=CompareMethod.Text)) Then
                 If MessageBox.Show("Das angegebene Snapshot Verzeichnis existiert nicht. Soll es angelegt werden?",
                                    "Snapshot Verzeichnis erstellen",
                                    MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.Yes Then
-                    Directory.CreateDirectory(txbSnapshotDirectory.Text.Replace("%ModelName%", modelName))
+                    Directory.CreateDirectory(Replace(txbSnapshotDirectory.Text, "%ModelName%", modelName, Compare:=CompareMethod.Text))
                 Else
                     boolEnableAutomatic = True 'Automatic enabling in any case
                     Exit Sub
@@ -613,9 +613,8 @@ RebootOK:
             'Replace file name placeholders
             strFileName = IO.Path.Combine(txbSnapshotDirectory.Text, txbSnapshotSession.Text & "_" &
                                           txbSnapshotVariant.Text & ".vir")
-            ' The whole path is lowercased before the replacement so the placeholder matches in
-            ' any case. Only the inserted model name keeps its case.
-            strFileName = strFileName.ToLower.Replace("%modelname%", modelName)
+            ' The placeholders match in any case; the rest of the path keeps its case.
+            strFileName = Replace(Replace(strFileName, "%ModelName%", modelName, Compare:=CompareMethod.Text), "%id%", "%id%", Compare:=CompareMethod.Text)
 
             If strFileName.Contains("%id%") Then 'increment if number
                 intIterator = 0
@@ -649,11 +648,11 @@ RebootOK:
 
                 With objStringBuilder
                     .AppendLine(";MODEL=" & modelName)
-                    .AppendLine(";SESSION=" & txbSnapshotSession.Text.Replace("%ModelName%", modelName))
+                    .AppendLine(";SESSION=" & Replace(txbSnapshotSession.Text, "%ModelName%", modelName, Compare:=CompareMethod.Text))
                     Dim strFlagalt = txbSnapshotVariant.Text
                     ' intIterator still holds the index chosen for the file name, so VARIANT
                     ' matches it. Without %id% it stays 0 and is unused.
-                    strFlagalt = strFlagalt.Replace("%id%", leadingZero(intIterator, 4))
+                    strFlagalt = Replace(strFlagalt, "%id%", leadingZero(intIterator, 4), Compare:=CompareMethod.Text)
                     .AppendLine(";VARIANT=" & strFlagalt)
 
                     ' The German culture fixes the date order and separators. "yyy" prints the

@@ -32,6 +32,8 @@ Public Class peanDiagram
     Public _bolShowMeas As Boolean = False
     Public _bolShowMax As Boolean = False
     Public _bolHighQuality As Boolean = False
+    '' Channels whose curve and legend are drawn while they are active; an active channel holds data.
+    Public _bolChannelVisible() As Boolean = {True, True, True, True, True}
 
     Private ReadOnly _bitmap As Bitmap
     Private ReadOnly _font As Font
@@ -152,7 +154,7 @@ Public Class peanDiagram
         Dim found As Boolean = False
         Dim highest As Double = 0
         For ch As Integer = 0 To CHANNEL_COUNT - 1
-            If Not _active(ch) Then Continue For
+            If Not (_active(ch) AndAlso _bolChannelVisible(ch)) Then Continue For
             Dim v() As Double = If(ch = 0 AndAlso _avg(0) IsNot Nothing, _avg(0), _y(ch))
             If v Is Nothing Then Continue For
             For i As Integer = 0 To Math.Min(n, v.Length) - 1
@@ -233,7 +235,7 @@ Public Class peanDiagram
         Using g As Graphics = Graphics.FromImage(_bitmap)
             g.SmoothingMode = If(_bolHighQuality, Drawing2D.SmoothingMode.AntiAlias, Drawing2D.SmoothingMode.None)
             For ch As Integer = 0 To CHANNEL_COUNT - 1
-                If Not _active(ch) OrElse _y(ch) Is Nothing OrElse _y(ch).Length = 0 Then Continue For
+                If Not (_active(ch) AndAlso _bolChannelVisible(ch)) OrElse _y(ch) Is Nothing OrElse _y(ch).Length = 0 Then Continue For
                 If _bolShowMax AndAlso _max(ch) IsNot Nothing AndAlso _max(ch).Length = _x(ch).Length Then
                     drawPolyline(g, _maxPens(ch), _x(ch), _max(ch))
                 End If
@@ -261,7 +263,7 @@ Public Class peanDiagram
             Dim lineHeight As Single = g.MeasureString("Ag", _font).Height
             Dim ly As Single = 2
             For ch As Integer = 0 To CHANNEL_COUNT - 1
-                If Not _active(ch) OrElse String.IsNullOrEmpty(_names(ch)) Then Continue For
+                If Not (_active(ch) AndAlso _bolChannelVisible(ch)) OrElse String.IsNullOrEmpty(_names(ch)) Then Continue For
                 Dim w As Single = g.MeasureString(_names(ch), _font).Width
                 g.DrawString(_names(ch), _font, _channelBrushes(ch), _bitmap.Width - w - 4, ly)
                 ly += lineHeight
@@ -274,17 +276,18 @@ Public Class peanDiagram
     End Function
 
     ''' <summary>
-    ''' Highest magnitude of channel ch among its points whose rounded pixel x equals x; 0 where the
-    ''' channel has no point.
+    ''' Highest magnitude of channel ch among its points whose rounded pixel x is nearest to x; 0
+    ''' where the channel has no point.
     ''' </summary>
     Public Function getDiagramValueAtX(x As Integer, ch As Integer) As Integer
         Dim result As Double = 0
-        Dim found As Boolean = False
+        Dim bestDistance As Integer = Integer.MaxValue
         If _y(ch) Is Nothing Then Return 0
         For i As Integer = 0 To _y(ch).Length - 1
-            If roundedPixelX(_x(ch)(i)) = x AndAlso (Not found OrElse _y(ch)(i) > result) Then
+            Dim distance As Integer = Math.Abs(roundedPixelX(_x(ch)(i)) - x)
+            If distance < bestDistance OrElse (distance = bestDistance AndAlso _y(ch)(i) > result) Then
                 result = _y(ch)(i)
-                found = True
+                bestDistance = distance
             End If
         Next
         Return CInt(result)

@@ -4,7 +4,7 @@ Imports ViRAGUI
 Public Class SnapshotTests
     Implements IDisposable
 
-    Private ReadOnly dir As String = Path.Combine(Path.GetTempPath(), "vira-snap-" & Guid.NewGuid().ToString("N"))
+    Private ReadOnly dir As String = Path.Combine(Path.GetTempPath(), "ViRA-Snap-" & Guid.NewGuid().ToString("N"))
     Private ReadOnly frm As FormMain
     Private ReadOnly freqs(2048) As Double
     Private ReadOnly mags(2048) As Integer
@@ -62,7 +62,7 @@ Public Class SnapshotTests
     <Fact>
     Public Sub SavedSnapshotLoadsBackIntoChannel1AndIsRemovedAgain()
         Dim saved = Save("OK")
-        Dim file = Path.Combine(dir, "flug_a.vir")
+        Dim file = Path.Combine(dir, "Flug_A.vir")
         Assert.Contains(saved, Function(m) m.Contains("Snapshot wurde gespeichert") And m.Contains(file))
 
         Assert.Empty(ClickLoad1(file))
@@ -89,15 +89,15 @@ Public Class SnapshotTests
         Ctl(Of TextBox)(frm, "txbSnapshotVariant").Text = ""
         Save("Yes", "OK")
         Save("OK")
-        Assert.True(File.Exists(Path.Combine(dir, "flug_0000.vir")))
-        Assert.Contains(";VARIANT=0001", File.ReadAllLines(Path.Combine(dir, "flug_0001.vir")))
+        Assert.True(File.Exists(Path.Combine(dir, "Flug_0000.vir")))
+        Assert.Contains(";VARIANT=0001", File.ReadAllLines(Path.Combine(dir, "Flug_0001.vir")))
     End Sub
 
     <Fact>
     Public Sub ScreenshotOptionWritesThePngBesideTheSnapshot()
         Ctl(Of CheckBox)(frm, "cbTakeScreenshot").Checked = True
         Save("OK")
-        Using png As Image = Image.FromFile(Path.Combine(dir, "flug_a.png"))
+        Using png As Image = Image.FromFile(Path.Combine(dir, "Flug_A.png"))
             Dim pb = Ctl(Of PictureBox)(frm, "pbDiagram")
             Assert.Equal(New Size(pb.Width, Ctl(Of PictureBox)(frm, "pbDiagramHeader").Height + pb.Height), png.Size)
         End Using
@@ -107,7 +107,7 @@ Public Class SnapshotTests
     Public Sub SnapshotSavedWhileRmsIsZeroLoadsAgain()
         frm.RMS = 0
         Save("OK")
-        Assert.Empty(ClickLoad1(Path.Combine(dir, "flug_a.vir")))
+        Assert.Empty(ClickLoad1(Path.Combine(dir, "Flug_A.vir")))
         Assert.Equal(0.0, CDbl(Info1().RMS))
         Assert.Equal("Entfernen", Ctl(Of Button)(frm, "btnLoadSnapshot1").Text)
     End Sub
@@ -129,7 +129,7 @@ Public Class SnapshotTests
         Ctl(Of TextBox)(frm, "txbSnapshotDirectory").Text = ""
         Try
             Dim messages = Save("Yes", "Yes", "OK") ' the model's folder, create it, saved
-            Assert.True(File.Exists(Path.Combine(docs, frm.modelName, "flug_a.vir")), String.Join(vbLf, messages))
+            Assert.True(File.Exists(Path.Combine(docs, frm.modelName, "Flug_A.vir")), String.Join(vbLf, messages))
         Finally
             If Directory.Exists(Path.Combine(docs, frm.modelName)) Then Directory.Delete(Path.Combine(docs, frm.modelName), True)
             Dim placeholder As String = Path.Combine(docs, "%ModelName%")
@@ -148,6 +148,32 @@ Public Class SnapshotTests
     End Sub
 
     <Fact>
+    Public Sub SnapshotModeLastsWhileAChannelHoldsDataAlsoAfterARefusedFile()
+        Save("OK")
+        Assert.True(File.Exists(Path.Combine(dir, "Flug_A.vir")))
+        ClickLoad1(Path.Combine(dir, "Flug_A.vir"))
+        Dim bad = Path.Combine(dir, "bad.vir")
+        IO.File.WriteAllLines(bad, {";MODEL=Jet", "0;abc;7"})
+        ClickLoad1(bad, 2)
+        Assert.True(frm.IsSnapshotMode)
+        Assert.True(Ctl(Of CheckBox)(frm, "cbShowHz").Enabled)
+        ClickLoad1() ' removes channel 1
+        Assert.False(frm.IsSnapshotMode)
+        Assert.False(Ctl(Of CheckBox)(frm, "cbShowHz").Enabled)
+    End Sub
+
+    <Fact>
+    Public Sub CursorReadoutOfflineShowsTheNearestPointOfTheSnapshotCurve()
+        Dim file = Path.Combine(dir, "flat.vir")
+        IO.File.WriteAllLines(file, {";MODEL=Jet"}.Concat(Enumerable.Range(1, 50).Select(Function(i) "0;" & i * 20 & ";4000")))
+        ClickLoad1(file)
+        For Each x In {100, 101, 102, 103}
+            Invoke(frm, "pbFreqSpectrum_MouseMove", frm, New MouseEventArgs(MouseButtons.None, 0, x, 50, 0))
+            Assert.EndsWith("  4  ", Ctl(Of Label)(frm, "lblCursorInfo").Text)
+        Next
+    End Sub
+
+    <Fact>
     Public Sub AutomaticModeSavesSilentlyOverwritingAndStopsWhenTheUserCancels()
         Dim record = Ctl(Of Button)(frm, "btnRecord")
         record.PerformClick()
@@ -156,7 +182,7 @@ Public Class SnapshotTests
 
         Assert.Empty(Save())
         Assert.Empty(Save()) ' the same file again: no overwrite question, no confirmation
-        Assert.True(File.Exists(Path.Combine(dir, "flug_a.vir")))
+        Assert.True(File.Exists(Path.Combine(dir, "Flug_A.vir")))
 
         Ctl(Of TextBox)(frm, "txbSnapshotSession").Text = ""
         Save("No") ' no session name: the user declines the model name
@@ -172,14 +198,14 @@ Public Class SnapshotTests
         Using New DialogAnswerer("OK")
             Invoke(frm, "FormMain_KeyDown", frm, ctrlS)
         End Using
-        Assert.False(File.Exists(Path.Combine(dir, "flug_a.vir")))
+        Assert.False(File.Exists(Path.Combine(dir, "Flug_A.vir")))
 
         Ctl(Of Button)(frm, "btnSnapshotSave").Enabled = True
         Using dlg As New DialogAnswerer("OK")
             Invoke(frm, "FormMain_KeyDown", frm, ctrlS)
             Assert.Contains(dlg.Messages, Function(m) m.Contains("Snapshot wurde gespeichert"))
         End Using
-        Assert.True(File.Exists(Path.Combine(dir, "flug_a.vir")))
+        Assert.True(File.Exists(Path.Combine(dir, "Flug_A.vir")))
     End Sub
 
 End Class
