@@ -653,9 +653,7 @@ Partial Public Class FormMain
             MouseX = e.X
             Dim dblCursorFreq As Double = DiagXValueToFrequency(MouseX)
 
-            ' The value of the curve under the cursor: live while connected, else the snapshot channel
-            Dim ch As Integer = If(IsViRAConnected, 0, Math.Max(intPeakChannel, 0))
-            Dim strPeakInfo As String = "+: " & generateFreqRPMMagInfo(dblCursorFreq, FFTDiagram.getDiagramValueAtX(e.X, ch))
+            Dim strPeakInfo As String = "+: " & generateFreqRPMMagInfo(dblCursorFreq, FFTDiagram.getDiagramValueAtX(e.X, cursorChannel()))
             lblCursorInfo.Text = strPeakInfo
             HasSomethingChanged = True
         End If
@@ -1009,9 +1007,14 @@ Partial Public Class FormMain
         If HasToUpdateXAxisLegend Or HasToUpdateYAxisLegend Then DrawXYAxisDiagramLegend()
     End Sub
 
+    '' The curve the cursor reads: live while connected, else the snapshot channel
+    Private Function cursorChannel() As Integer
+        Return If(IsViRAConnected, 0, Math.Max(intPeakChannel, 0))
+    End Function
+
     '' The marker snaps to the highest point within nudSnapRadius pixels
     Private Function snapMarkerX(ByVal x As Integer) As Integer
-        Dim ch As Integer = If(IsViRAConnected, 0, Math.Max(intPeakChannel, 0))
+        Dim ch As Integer = cursorChannel()
         Dim intBestX As Integer = x
         For dx As Integer = -nudSnapRadius.Value To nudSnapRadius.Value
             If FFTDiagram.getDiagramValueAtX(x + dx, ch) > FFTDiagram.getDiagramValueAtX(intBestX, ch) Then intBestX = x + dx

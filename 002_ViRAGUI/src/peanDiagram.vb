@@ -32,7 +32,7 @@ Public Class peanDiagram
     Public _bolShowMeas As Boolean = False
     Public _bolShowMax As Boolean = False
     Public _bolHighQuality As Boolean = False
-    '' Channels whose curve and legend are drawn while they are active; an active channel holds data.
+    '' Channels whose curve and legend are drawn while they are active
     Public _bolChannelVisible() As Boolean = {True, True, True, True, True}
 
     Private ReadOnly _bitmap As Bitmap
@@ -83,6 +83,11 @@ Public Class peanDiagram
 
     Public Function IsChannelActive(ch As Integer) As Boolean
         Return _active(ch)
+    End Function
+
+    '' An active channel holds data; it is drawn while _bolChannelVisible also holds.
+    Private Function isDrawn(ch As Integer) As Boolean
+        Return _active(ch) AndAlso _bolChannelVisible(ch)
     End Function
 
     ''' <summary>
@@ -154,7 +159,7 @@ Public Class peanDiagram
         Dim found As Boolean = False
         Dim highest As Double = 0
         For ch As Integer = 0 To CHANNEL_COUNT - 1
-            If Not (_active(ch) AndAlso _bolChannelVisible(ch)) Then Continue For
+            If Not isDrawn(ch) Then Continue For
             Dim v() As Double = If(ch = 0 AndAlso _avg(0) IsNot Nothing, _avg(0), _y(ch))
             If v Is Nothing Then Continue For
             For i As Integer = 0 To Math.Min(n, v.Length) - 1
@@ -235,7 +240,7 @@ Public Class peanDiagram
         Using g As Graphics = Graphics.FromImage(_bitmap)
             g.SmoothingMode = If(_bolHighQuality, Drawing2D.SmoothingMode.AntiAlias, Drawing2D.SmoothingMode.None)
             For ch As Integer = 0 To CHANNEL_COUNT - 1
-                If Not (_active(ch) AndAlso _bolChannelVisible(ch)) OrElse _y(ch) Is Nothing OrElse _y(ch).Length = 0 Then Continue For
+                If Not isDrawn(ch) OrElse _y(ch) Is Nothing OrElse _y(ch).Length = 0 Then Continue For
                 If _bolShowMax AndAlso _max(ch) IsNot Nothing AndAlso _max(ch).Length = _x(ch).Length Then
                     drawPolyline(g, _maxPens(ch), _x(ch), _max(ch))
                 End If
@@ -263,7 +268,7 @@ Public Class peanDiagram
             Dim lineHeight As Single = g.MeasureString("Ag", _font).Height
             Dim ly As Single = 2
             For ch As Integer = 0 To CHANNEL_COUNT - 1
-                If Not (_active(ch) AndAlso _bolChannelVisible(ch)) OrElse String.IsNullOrEmpty(_names(ch)) Then Continue For
+                If Not isDrawn(ch) OrElse String.IsNullOrEmpty(_names(ch)) Then Continue For
                 Dim w As Single = g.MeasureString(_names(ch), _font).Width
                 g.DrawString(_names(ch), _font, _channelBrushes(ch), _bitmap.Width - w - 4, ly)
                 ly += lineHeight
