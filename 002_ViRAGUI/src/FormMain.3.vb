@@ -1007,9 +1007,15 @@ Partial Public Class FormMain
         If HasToUpdateXAxisLegend Or HasToUpdateYAxisLegend Then DrawXYAxisDiagramLegend()
     End Sub
 
-    '' The curve the cursor reads: live while connected, else the snapshot channel
+    '' The curve the cursor reads: live while connected, else a drawn snapshot channel,
+    '' the last loaded one first
     Private Function cursorChannel() As Integer
-        Return If(IsViRAConnected, 0, Math.Max(intPeakChannel, 0))
+        If IsViRAConnected Then Return 0
+        Dim cbChannels() As CheckBox = {cbChannel1, cbChannel2, cbChannel3, cbChannel4}
+        For Each ch As Integer In {intPeakChannel, 1, 2, 3, 4}
+            If ch >= 1 AndAlso ch <= 4 AndAlso FFTDiagram.IsChannelActive(ch) AndAlso cbChannels(ch - 1).Checked Then Return ch
+        Next
+        Return 0
     End Function
 
     '' The marker snaps to the highest point within nudSnapRadius pixels

@@ -174,6 +174,22 @@ Public Class SnapshotTests
     End Sub
 
     <Fact>
+    Public Sub CursorReadoutOfflineReadsTheLastLoadedChannelWhileItIsDrawnElseTheFirstDrawn()
+        For ch = 1 To 2
+            Dim file = Path.Combine(dir, "flat" & ch & ".vir"), level = ";" & ch * 2000
+            IO.File.WriteAllLines(file, {";MODEL=Jet"}.Concat(Enumerable.Range(1, 50).Select(Function(i) "0;" & i * 20 & level)))
+            ClickLoad1(file, ch)
+        Next
+        Dim readout = Function()
+                          Invoke(frm, "pbFreqSpectrum_MouseMove", frm, New MouseEventArgs(MouseButtons.None, 0, 100, 50, 0))
+                          Return Ctl(Of Label)(frm, "lblCursorInfo").Text
+                      End Function
+        Assert.EndsWith("  4  ", readout())
+        Ctl(Of CheckBox)(frm, "cbChannel2").Checked = False
+        Assert.EndsWith("  2  ", readout())
+    End Sub
+
+    <Fact>
     Public Sub AutomaticModeSavesSilentlyOverwritingAndStopsWhenTheUserCancels()
         Dim record = Ctl(Of Button)(frm, "btnRecord")
         record.PerformClick()
