@@ -50,7 +50,7 @@ Public Class FormDocViRA
 
             End If
 
-            If dummy.Typ = "" Then
+            If dummy.Typ = "" AndAlso Debugger.IsAttached Then
 
                 Stop
             End If

@@ -528,12 +528,10 @@ Partial Public Class FormMain
                                 '' Wait till "[DONE]" was received
                                 cmd = ""
                                 While cmd <> "[DONE]"
-                                    If SerialPortViRA.BytesToRead > 0 Then
-                                        cmd = SerialPortViRA.ReadTo(EOL).Trim
-                                        addTerminalListLine(cmd)
+                                    cmd = SerialPortViRA.ReadTo(EOL).Trim
+                                    addTerminalListLine(cmd)
 
-                                        readModuleConfiguration(cmd)
-                                    End If
+                                    readModuleConfiguration(cmd)
                                 End While
 
                                 IsNewConfigFromViRA = True
@@ -545,10 +543,8 @@ Partial Public Class FormMain
                                 ' Keeps reading past "[DONE]" while bytes remain, so trailing
                                 ' output is consumed before "conf" is sent.
                                 While cmd <> "[DONE]" Or SerialPortViRA.BytesToRead > 0
-                                    If SerialPortViRA.BytesToRead > 0 Then
-                                        cmd = SerialPortViRA.ReadTo(EOL).Trim
-                                        addTerminalListLine(cmd)
-                                    End If
+                                    cmd = SerialPortViRA.ReadTo(EOL).Trim
+                                    addTerminalListLine(cmd)
                                 End While
 
 
@@ -565,14 +561,10 @@ Partial Public Class FormMain
 
                                 '' Wait till "[DONE]" was received
                                 While cmd <> "[DONE]"
-                                    If SerialPortViRA.BytesToRead > 0 Then
-                                        cmd = SerialPortViRA.ReadTo(EOL).Trim
-                                        addTerminalListLine(cmd)
+                                    cmd = SerialPortViRA.ReadTo(EOL).Trim
+                                    addTerminalListLine(cmd)
 
-                                        readModuleConfiguration(cmd)
-
-
-                                    End If
+                                    readModuleConfiguration(cmd)
                                 End While
 
                                 HasViRAProcessedCommands = True
@@ -587,10 +579,8 @@ Partial Public Class FormMain
 
                                 '' Wait till [DONE] was received
                                 While cmd <> "[DONE]"
-                                    If SerialPortViRA.BytesToRead > 0 Then
-                                        cmd = SerialPortViRA.ReadTo(EOL).Trim
-                                        addTerminalListLine(cmd)
-                                    End If
+                                    cmd = SerialPortViRA.ReadTo(EOL).Trim
+                                    addTerminalListLine(cmd)
                                 End While
 
                                 cmd = ""
@@ -604,12 +594,8 @@ Partial Public Class FormMain
                                     ' also ends the wait.
                                     While Not cmd.EndsWith("[DONE]")
 
-                                        If SerialPortViRA.BytesToRead > 0 Then
-
-                                            cmd = SerialPortViRA.ReadTo(EOL).Trim
-                                            addTerminalListLine(cmd)
-
-                                        End If
+                                        cmd = SerialPortViRA.ReadTo(EOL).Trim
+                                        addTerminalListLine(cmd)
                                     End While
 
                                     SerialCommandsToSend.Remove(SerialCommandsToCheck)
@@ -621,12 +607,8 @@ Partial Public Class FormMain
 
                                         While Not cmd.EndsWith("[DONE]")
 
-                                            If SerialPortViRA.BytesToRead > 0 Then
-
-                                                cmd = SerialPortViRA.ReadTo(EOL).Trim
-                                                addTerminalListLine(cmd)
-
-                                            End If
+                                            cmd = SerialPortViRA.ReadTo(EOL).Trim
+                                            addTerminalListLine(cmd)
                                         End While
 
                                         SerialCommandsToSend.Remove(SerialCommandsToCheck)
@@ -797,8 +779,8 @@ Partial Public Class FormMain
                                             IntegratorFFTFrequencies(IntegratorCount, intC) = FFTFreqs(intC)
 
                                             '' Let's check if integrator should be used or not
-                                            If UseIntegrator = True Then
-                                                ' With UseIntegrator True, the peak comes from the
+                                            If UseIntegrator = False Then
+                                                ' With UseIntegrator False, the peak comes from the
                                                 ' current frame alone. Otherwise it is the largest
                                                 ' value for this bin across integrator rows 0 to
                                                 ' IntegratorCount. Rows above IntegratorCount are
@@ -987,7 +969,11 @@ Partial Public Class FormMain
 
                             ' The drained lines go to the terminal, then any partial line left in
                             ' the buffer is dropped.
-                            cmd = SerialPortViRA.ReadTo(EOL).Trim
+                            Try
+                                cmd = SerialPortViRA.ReadTo(EOL).Trim
+                            Catch ex As TimeoutException
+                                Exit While
+                            End Try
                             addTerminalListLine(cmd)
 
                         End While
@@ -1080,16 +1066,17 @@ Partial Public Class FormMain
         ' so no bin exceeds the request and the loop falls through.
         For i As Integer = 0 To FFT_SIZE - 1
             If FFTFrequencies(i) > intFrequency Then
-                ' With a step of 10 and a request of 25, the first bin above 25 is index 2 (30
-                ' Hz), and this returns 3. The last bin is returned as it is.
-                If Math.Abs(FFTFrequencies(i) - intFrequency) < Math.Abs(FFTFrequencies(i) - intFrequency) Or i = FFT_SIZE - 1 Then
+                ' The nearer of this bin and the one below it. With a step of 10 and a request
+                ' of 26, the first bin above 26 is index 2 (30 Hz), which is returned; a request
+                ' of 24 returns index 1 (20 Hz). A tie gives the lower bin.
+                If i = 0 OrElse Math.Abs(FFTFrequencies(i) - intFrequency) < Math.Abs(FFTFrequencies(i - 1) - intFrequency) Then
                     Return i
                 Else
-                    Return i + 1
+                    Return i - 1
                 End If
             End If
         Next
-        Return CInt(FFTFrequencies(FFT_SIZE - 1))
+        Return FFT_SIZE - 1
     End Function
 
 

@@ -289,9 +289,11 @@ Partial Public Class FormMain
                         .AppendLine("Kein COM-Port gefunden")
                     End With
                     MessageBox.Show(s.ToString(), "Verbindungsfehler", MessageBoxButtons.OK, MessageBoxIcon.Error)
-                    ' The guard must be cleared here because Exit Sub skips the reset at the end
-                    ' of the handler; the Finally block still runs setControls.
+                    ' The guard and the start mode must be reset here because Exit Sub skips the
+                    ' reset at the end of the handler; the Finally block still runs setControls.
                     IsStarted = False
+                    bolStartMode = True
+                    btnStart.Image = My.Resources.START_ON
                     Exit Sub
                 End If
 
@@ -632,11 +634,13 @@ Partial Public Class FormMain
             ' Reads FFTFrequencies(idx + 1) up to index 1023, so the table must hold at least 1024
             ' entries.
             If FFTFrequencies(idx) <= dblFreq And FFTFrequencies(idx + 1) > dblFreq Then
-                ' The lower neighbour wins ties: with bins 10 and 20, an input of 15 returns 10.
-                ' Every other case, including inputs outside the table, falls through to the
-                ' unchanged input.
+                ' The nearer neighbour wins, the lower one on ties: with bins 10 and 20, an input
+                ' of 15 returns 10 and 16 returns 20. Inputs outside the table fall through to
+                ' the unchanged input.
                 If Math.Abs(FFTFrequencies(idx + 1) - dblFreq) >= Math.Abs(FFTFrequencies(idx) - dblFreq) Then
                     Return FFTFrequencies(idx)
+                Else
+                    Return FFTFrequencies(idx + 1)
                 End If
             End If
         Next
@@ -730,10 +734,10 @@ Partial Public Class FormMain
         Try
             If IsAutoZoomModeActive = True Then btnAutoZoom_Click(Me, Nothing)
 
-            ' One notch is 120 units, so with 3 lines per notch this gives 3. Each wheel event
-            ' moves one zoom step whatever its size. A system setting of 0 lines makes every turn
-            ' zoom out, and page-wise scrolling (-1) reverses the direction.
-            If CInt(e.Delta * SystemInformation.MouseWheelScrollLines / 120) > 0 Then zoomin() Else zoomOut()
+            ' Only the sign counts, so a small delta of a fine wheel zooms as a notch of 120 does.
+            ' Each wheel event moves one zoom step whatever its size. A system setting of 0 lines
+            ' makes every turn zoom out, and page-wise scrolling (-1) reverses the direction.
+            If e.Delta * SystemInformation.MouseWheelScrollLines > 0 Then zoomin() Else zoomOut()
             HasSomethingChanged = True
 
         Catch ex As Exception

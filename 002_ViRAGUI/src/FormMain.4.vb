@@ -163,7 +163,7 @@ Partial Public Class FormMain
                                     End If
                                     If PeakMagnitude(0) < FFTMagnitudes(position) Then
                                         PeakMagnitude(0) = FFTMagnitudes(position)
-                                        PeakFrequency(0) = FFTFrequencies(position)
+                                        PeakFrequency(0) = FFTFreqs(position)
                                     End If
 
                                     ' position is not bounded here. More data rows than the arrays
@@ -371,12 +371,13 @@ Partial Public Class FormMain
 #Region "VIB LVLS"
     ''' <summary>
     ''' Accepts one uppercase letter A to Z followed by an integer 0 to 250, for example "B120". A
-    ''' non-numeric tail makes CInt throw instead of returning False.
+    ''' non-numeric tail returns False.
     ''' </summary>
     Function checkVibRange(ByVal strVib As String) As Boolean
         If strVib.Length < 2 Then Return False
         Dim charCode As Int32 = Convert.ToInt32(strVib(0))
         If charCode < Asc("A") Or charCode > Asc("Z") Then Return False
+        If Not IsNumeric(strVib.Substring(1)) Then Return False
         Dim intVib As Integer = CInt(strVib.Substring(1))
         If intVib < 0 Or intVib > 250 Then Return False
         Return True
@@ -524,6 +525,7 @@ Partial Public Class FormMain
                 IsViRAModelChanged = True
                 clearColorIndicator()
             Catch ex As Exception
+                enableGUI()
                 MessageBox.Show("Fehler beim Modellwechsel: " & CR & ex.ToString(), "Modellauswahl", MessageBoxButtons.OK, MessageBoxIcon.Error)
             Finally
 

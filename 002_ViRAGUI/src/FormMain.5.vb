@@ -342,10 +342,13 @@ Partial Public Class FormMain
                 Thread.Sleep(25)
             Loop
 
-            ' A nonzero exit code only skips the log line; the update still continues.
+            ' A nonzero exit code, such as for an invalid firmware file, ends the update.
             If FlasherCompileProcess.ExitCode = 0 Then
                 firmwareUpdate.lbInfo.Items.Add("Flashvorgang intialisiert")
                 Application.DoEvents()
+            Else
+                MessageBox.Show("ViRA Update Vorgang konnte nicht durchgeführt werden!", strCaption, MessageBoxButtons.OK, MessageBoxIcon.Error)
+                Exit Sub
             End If
 
 
@@ -415,8 +418,7 @@ Partial Public Class FormMain
                     Application.DoEvents()
                 Loop
 RebootOK:
-                ' If the 10 s run out, found stays True, this block is skipped, and execution
-                ' still reaches the success message below.
+                ' If the 10 s run out, found stays True and the update ends as failed.
                 If Not found Then
                     firmwareUpdate.lbInfo.Items.Add("ViRA Bootvorgang")
                     Application.DoEvents()
@@ -426,11 +428,11 @@ RebootOK:
 
                     Dim boolStillRunning = False
 
-                    ' The name match is case-insensitive and also matches teensy_reboot and
-                    ' teensy_post_compile. Exit For leaves the first match in FlasherProcess2, and
-                    ' only that one is killed.
+                    ' The name match is case-insensitive and takes the loader alone, not
+                    ' teensy_reboot or teensy_post_compile. Exit For leaves the first match in
+                    ' FlasherProcess2, and only that one is killed.
                     For Each FlasherProcess2 In Diagnostics.Process.GetProcesses()
-                        If FlasherProcess2.ProcessName.ToLower.Contains("teensy") Then
+                        If FlasherProcess2.ProcessName.ToLower = "teensy" Then
                             boolStillRunning = True
                             Exit For
                         End If
@@ -440,6 +442,9 @@ RebootOK:
                         FlasherProcess2.Kill() ' Flasher Process 2 beenden
                     End If
 
+                Else
+                    MessageBox.Show("ViRA Update Vorgang konnte nicht durchgeführt werden!", strCaption, MessageBoxButtons.OK, MessageBoxIcon.Error)
+                    Exit Sub
                 End If
 
             Else
@@ -691,6 +696,7 @@ RebootOK:
                     ' the bitmap call returns True.
                     If generateSnapshotBitmap(objScreenshotBitmap) Then
                         objScreenshotBitmap.Save(strFileName.Replace(".vir", ".png"), Imaging.ImageFormat.Png)
+                        objScreenshotBitmap.Dispose()
                     End If
 
                 End If

@@ -46,6 +46,26 @@ Public Class ConnectionTests
     End Sub
 
     <Fact>
+    Public Sub AQueuedCommandWhoseReplyNeverEndsGivesNoAnswerMessage()
+        Dim frm = NewMainForm()
+        Try
+            ' the reply to a queued "conf" lacks its "[DONE]"
+            Using m As New ScriptedModule({"[OK]", "MODEL=0", "[CONF_END]"}, {"1.0", "20", "100"}), answerer As New DialogAnswerer()
+                RunSession(frm, m.LinkPath, 15,
+                    Function()
+                        frm.sendViRAcommand("conf")
+                        Return True
+                    End Function,
+                    Function() False)
+                Assert.Contains(answerer.Messages, Function(x) x.StartsWith("Verbindungsfehler: Keine Antwort vom ViRA Modul"))
+            End Using
+            Assert.False(frm.IsViRAConnected)
+        Finally
+            frm.Close()
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub LicenceLineSetsExactlyTheOptionsWhoseFieldIsZero()
         Using frm As New ViRAGUI.FormMain()
             Invoke(frm, "readModuleConfiguration", "LIC=0/1/0/1")
@@ -83,6 +103,17 @@ Public Class ConnectionTests
         Assert.Equal(300, GetField(frm, "PeakMagnitude")(1))
         Assert.Equal(2.0, GetField(frm, "PeakFrequency")(1))
         Assert.Equal(21.5, GetField(frm, "unitTemperature"))
+    End Sub
+
+    <Fact>
+    Public Sub PeakIsTheFramesOwnWithoutIntegratorAndTheHeldFramesHighestWithIt()
+        Dim frames = {New String() {"1.0", "20", "500", "100"}, New String() {"1.0", "20", "100", "300"}}
+        Dim frm = ReadFrames(frames)
+        Assert.Equal(300, GetField(frm, "PeakMagnitude")(1))
+        Assert.Equal(2.0, GetField(frm, "PeakFrequency")(1))
+        frm = ReadFrames(Sub(f) Invoke(f, "btnIntegrator_Click", Nothing, EventArgs.Empty), frames)
+        Assert.Equal(500, GetField(frm, "PeakMagnitude")(1))
+        Assert.Equal(1.0, GetField(frm, "PeakFrequency")(1))
     End Sub
 
     <Fact>

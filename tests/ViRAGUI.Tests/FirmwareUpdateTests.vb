@@ -2,30 +2,43 @@ Public Class FirmwareUpdateTests
 
     Private Const Caption As String = "ViRA Firmware Update: "
     Private ReadOnly Success As String = Caption & "Firmware Update wurde erfolgreich durchgeführt!" & Environment.NewLine
+    Private Const Failure As String = Caption & "ViRA Update Vorgang konnte nicht durchgeführt werden!"
+    Private ReadOnly Firmware As String = Path.Combine(RepoRoot(), "stubs", "update-server", "ViRA_Firmware_1.6.0.hex")
 
     <Fact>
     Public Sub UpdateDisconnectsFlashesTheModuleAndReportsSuccess()
         Using m As New ViRAModule("/dev/ttyACM9"), tools As New FlasherTools(), answerer As New DialogAnswerer()
-            Dim frm = NewMainForm()
-            Try
-                Ctl(Of TextBox)(frm, "txbFirmwareFile").Text = Path.Combine(RepoRoot(), "stubs", "update-server", "ViRA_Firmware_1.6.0.hex")
-                Dim steps As New List(Of String)
-                Using RecordSteps(steps)
-                    Assert.True(RunSession(frm, m.LinkPath, 30,
-                        Function() frm.modelName = "Modell 0",
-                        Function()
-                            Press(frm, "btnFirmwareUpdate")
-                            Return True
-                        End Function))
-                End Using
-                Assert.Equal({"Starte ViRA Update", "Beende laufende Verbindung", "Prüfe Kommunikation", "Flashvorgang intialisiert", "Flashvorgang wird gestartet",
-                              "ViRA COM Port abgemeldet", "Flashvorgang läuft", "ViRA COM Port angemeldet", "ViRA Bootvorgang"}, steps)
-                Assert.Equal({Success}, answerer.Messages)
-                Assert.Empty(tools.StartedLoaders()) ' the loader is ended
-                Assert.True(File.Exists(m.LinkPath)) ' the module is back
-            Finally
-                frm.Close()
-            End Try
+            Assert.Equal({"Starte ViRA Update", "Beende laufende Verbindung", "Prüfe Kommunikation", "Flashvorgang intialisiert", "Flashvorgang wird gestartet",
+                          "ViRA COM Port abgemeldet", "Flashvorgang läuft", "ViRA COM Port angemeldet", "ViRA Bootvorgang"}, Flash(m, Firmware))
+            Assert.Equal({Success}, answerer.Messages)
+            Assert.Empty(tools.StartedLoaders()) ' the loader is ended
+            Assert.True(File.Exists(m.LinkPath)) ' the module is back
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub AFirmwareFileThePostCompileToolRefusesIsNotFlashed()
+        Dim hex As String = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString("N") & ".hex")
+        File.WriteAllText(hex, "kein Intel HEX")
+        Using m As New ViRAModule("/dev/ttyACM9"), tools As New FlasherTools(), answerer As New DialogAnswerer()
+            Assert.DoesNotContain("Flashvorgang wird gestartet", Flash(m, hex))
+            Assert.Equal({Failure}, answerer.Messages)
+        End Using
+        File.Delete(hex)
+    End Sub
+
+    <Fact>
+    Public Sub AModuleWhosePortDoesNotComeBackIsReportedAsFailed()
+        Using m As New ViRAModule("/dev/ttyACM9"), tools As New FlasherTools(), answerer As New DialogAnswerer()
+            ' the module is ended while its port is gone for the reboot, so the port stays gone
+            Using tmr As New Windows.Forms.Timer With {.Interval = 20}
+                AddHandler tmr.Tick, Sub() If Not File.Exists(m.LinkPath) Then m.Dispose()
+                tmr.Start()
+                Dim steps = Flash(m, Firmware)
+                Assert.Contains("Flashvorgang läuft", steps)
+                Assert.DoesNotContain("ViRA COM Port angemeldet", steps)
+            End Using
+            Assert.Equal({Failure}, answerer.Messages)
         End Using
     End Sub
 
@@ -50,7 +63,7 @@ Public Class FirmwareUpdateTests
         Using tools As New FlasherTools(), answerer As New DialogAnswerer()
             Dim frm = NewMainForm()
             Try
-                Ctl(Of TextBox)(frm, "txbFirmwareFile").Text = Path.Combine(RepoRoot(), "stubs", "update-server", "ViRA_Firmware_1.6.0.hex")
+                Ctl(Of TextBox)(frm, "txbFirmwareFile").Text = Firmware
                 Press(frm, "btnFirmwareUpdate")
                 Assert.Equal({Caption & "ViRA Modul wurde nicht gefunden!"}, answerer.Messages)
                 Assert.Empty(tools.StartedLoaders())
@@ -59,6 +72,26 @@ Public Class FirmwareUpdateTests
             End Try
         End Using
     End Sub
+
+    ''' <summary>Connects to the module, then starts the update with the firmware file; the steps the progress window listed.</summary>
+    Private Function Flash(m As ViRAModule, firmwareFile As String) As List(Of String)
+        Dim frm = NewMainForm()
+        Try
+            Ctl(Of TextBox)(frm, "txbFirmwareFile").Text = firmwareFile
+            Dim steps As New List(Of String)
+            Using RecordSteps(steps)
+                Assert.True(RunSession(frm, m.LinkPath, 30,
+                    Function() frm.modelName = "Modell 0",
+                    Function()
+                        Press(frm, "btnFirmwareUpdate")
+                        Return True
+                    End Function))
+            End Using
+            Return steps
+        Finally
+            frm.Close()
+        End Try
+    End Function
 
     ''' <summary>Records each step the progress window lists while it is open.</summary>
     Private Function RecordSteps(steps As List(Of String)) As IDisposable

@@ -143,6 +143,18 @@ Public Class LiveAnalysisTests
     End Sub
 
     <Fact>
+    Public Sub FrequencyLookupsTakeTheNearestBin()
+        Using frm As New ViRAGUI.FormMain()
+            Dim freqs As Double() = GetField(frm, "FFTFrequencies")
+            For i = 0 To 1023
+                freqs(i) = (i + 1) * 10
+            Next
+            Assert.Equal({1, 2, 1023}, {frm.getAppropriateSampleIndex(24), frm.getAppropriateSampleIndex(26), frm.getAppropriateSampleIndex(20000)})
+            Assert.Equal({10.0, 20.0}, {frm.GetAppropriateFFTFrequency(14), frm.GetAppropriateFFTFrequency(16)})
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub ViRAStyleLevelsAreWhatCheckVibRangeAccepts()
         Using frm As New ViRAGUI.FormMain()
             Assert.Equal("B120", frm.genVibInfo(1200))
