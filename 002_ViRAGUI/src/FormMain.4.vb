@@ -515,9 +515,9 @@ Partial Public Class FormMain
             Try
                 disableGUI()
                 sendViRAcommand("model=" & nudModelId.Value)
-                ' There is no timeout. The loop ends only once IsNewConfigFromViRA becomes true,
-                ' and DoEvents keeps the form processing messages meanwhile.
-                While Not IsNewConfigFromViRA
+                ' There is no timeout. The loop ends once IsNewConfigFromViRA becomes true or the
+                ' session ends, and DoEvents keeps the form processing messages meanwhile.
+                While Not IsNewConfigFromViRA And IsViRAConnected
                     Application.DoEvents()
                     Thread.Sleep(10)
                 End While

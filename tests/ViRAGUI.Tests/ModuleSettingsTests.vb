@@ -116,6 +116,30 @@ Public Class ModuleSettingsTests
     End Sub
 
     <Fact>
+    Public Sub AModelChangeTheModuleLeavesUnansweredEndsWithTheSession()
+        Using m As New ScriptedModule({"[OK]", "MODEL=0", "[CONF_END]", "[DONE]"}, {"1.0", "20", "100"}), answerer As New DialogAnswerer()
+            Dim frm = NewMainForm()
+            ' ends the wait for the new model's configuration, should the program not end it itself
+            Dim watchdog As New Threading.Timer(Sub() SetField(frm, "IsNewConfigFromViRA", True), Nothing, 20000, Threading.Timeout.Infinite)
+            Try
+                Dim waited As TimeSpan
+                RunSession(frm, m.LinkPath, 30,
+                    Function()
+                        Dim dtStart = DateTime.Now
+                        Ctl(Of NumericUpDown)(frm, "nudModelId").Value = 1
+                        waited = DateTime.Now - dtStart
+                        Return True
+                    End Function)
+                Assert.InRange(waited.TotalSeconds, 0, 15)
+                Assert.False(frm.IsViRAConnected)
+            Finally
+                watchdog.Dispose()
+                frm.Close()
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub SensorSettingsAreSentAsKeyValueAndReadBack()
         Using m As New ViRAModule(), answerer As New DialogAnswerer()
             Dim frm = NewMainForm()
