@@ -5,16 +5,16 @@ set -e
 cd "$(dirname "$0")"
 port=${1:-/dev/ttyUSB0}
 sh stubs/build.sh
-dotnet build 002_ViRAGUI/src -nologo -v q
-dotnet build 001_ViRASerializer/example -nologo -v q
-out=002_ViRAGUI/src/bin/Debug/net48
+dotnet build ViRAGUI/src -nologo -v q
+dotnet build ViRASerializer/example -nologo -v q
+out=ViRAGUI/src/bin/Debug/net48
 
 # The update server's address (app.config) points at the stand-in on this machine.
 sed -i '/name="UpdateServerURL"/{n;s#<value>.*</value>#<value>http://127.0.0.1:8765/</value>#}' $out/ViRAGUI.exe.config
 
 # DOC ViRA reads its tips from Application.LocalUserAppDataPath; the library's example writes them.
 docdir="${XDG_DATA_HOME:-$HOME/.local/share}/ViRAGUI/ViRAGUI/1.5.1"
-ls "$docdir"/*.bin >/dev/null 2>&1 || mono 001_ViRASerializer/example/bin/Debug/net48/ViRASerializerExample.exe "$docdir"
+ls "$docdir"/*.bin >/dev/null 2>&1 || mono ViRASerializer/example/bin/Debug/net48/ViRASerializerExample.exe "$docdir"
 
 python3 stubs/vira_module.py "$port" &
 module=$!
