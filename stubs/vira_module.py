@@ -1,8 +1,9 @@
 #!/usr/bin/env python3
 # STAND-IN for the ViRA vibration-analysis module (the real hardware on a serial
 # port). Not the product's firmware: it speaks the serial protocol that ViRAGUI
-# (FormMain.2.vb SerialHandler, FormMain.5.vb readModuleConfiguration) expects,
-# over a pseudo-terminal, so the program can be run and tested without the module.
+# (FormMain.Serial.vb SerialHandler, FormMain.ConfigurationAndUpdates.vb
+# readModuleConfiguration) expects, over a pseudo-terminal, so the program can be
+# run and tested without the module.
 #
 # Usage: python3 stubs/vira_module.py LINKPATH     (e.g. /dev/ttyUSB0)
 # LINKPATH becomes a symlink to the pty slave. SIGUSR1 = "reboot" (the port
