@@ -484,7 +484,7 @@ Partial Public Class FormMain
             txbModelName.BackColor = Color.White
             BitmapFFTDiagram = New Bitmap(pbDiagram.Width, pbDiagram.Height)
             BitmapDiagramHeader = New Bitmap(pbDiagramHeader.Width, pbDiagramHeader.Height)
-            FFTDiagram = New peanDiagram(pbDiagram, Font)
+            FFTDiagram = New SpectrumDiagram(pbDiagram, Font)
 
 
             With FFTDiagram.Scope

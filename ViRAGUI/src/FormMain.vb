@@ -61,7 +61,7 @@ Partial Public Class FormMain
     ''' </summary>
     Private Const FFT_SIZE_RESULT As Integer = 512
 
-    Private FFTDiagram As peanDiagram
+    Private FFTDiagram As SpectrumDiagram
 
     'Options sends to ViRA Arduino Software Firmware
 

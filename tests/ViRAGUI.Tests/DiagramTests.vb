@@ -1,14 +1,14 @@
 Imports ViRAGUI
 
-''' <summary>The spectrum diagram (peanDiagram) on a 200 x 100 picture box, as FormMain builds it.</summary>
+''' <summary>SpectrumDiagram on a 200 x 100 picture box, as FormMain builds it.</summary>
 Public Class DiagramTests
 
     Private Const W As Integer = 200
     Private Const H As Integer = 100
 
-    Private Shared Function NewDiagram() As peanDiagram
+    Private Shared Function NewDiagram() As SpectrumDiagram
         Using pb As New PictureBox With {.Width = W, .Height = H}
-            Dim d As New peanDiagram(pb, New Font(FontFamily.GenericSansSerif, 8))
+            Dim d As New SpectrumDiagram(pb, New Font(FontFamily.GenericSansSerif, 8))
             ' Full ranges differ from the visible ones, so scaling to the wrong one shows.
             d.Scope.maxX = 60000 : d.Scope.maxVisibleX = 30000
             d.Scope.maxY = 10000000 : d.Scope.maxVisibleY = 20000
@@ -17,7 +17,7 @@ Public Class DiagramTests
     End Function
 
     ''' <summary>The highest row of column x in the channel's colour, -1 if none.</summary>
-    Private Shared Function TopRowOf(d As peanDiagram, x As Integer, col As Color) As Integer
+    Private Shared Function TopRowOf(d As SpectrumDiagram, x As Integer, col As Color) As Integer
         d.ClearDiagram()
         d.UpdateDiagram()
         For y As Integer = 0 To H - 1

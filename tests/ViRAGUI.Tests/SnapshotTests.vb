@@ -55,8 +55,8 @@ Public Class SnapshotTests
         Return CType(GetField(frm, "snapshotInfo"), Array).GetValue(1)
     End Function
 
-    Private Function Diagram() As peanDiagram
-        Return CType(GetField(frm, "FFTDiagram"), peanDiagram)
+    Private Function Diagram() As SpectrumDiagram
+        Return CType(GetField(frm, "FFTDiagram"), SpectrumDiagram)
     End Function
 
     <Fact>

@@ -3,7 +3,7 @@
 ''' the size of the picture box. The caller composes a frame by calling ClearDiagram, the grid and
 ''' mark methods and UpdateDiagram, then shows Image() in the picture box.
 ''' </summary>
-Public Class peanDiagram
+Public Class SpectrumDiagram
 
     ''' <summary>
     ''' Full and visible range of the magnitude (Y) and of the x axis (UpM). The curves are scaled
