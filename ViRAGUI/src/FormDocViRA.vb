@@ -8,20 +8,20 @@ Public Class FormDocViRA
     Private intTotalCS As Integer = 0
     Private intCurrentCS As Integer = 0
 
-    Private Function getNumerOfCS(ByVal strCategorie As String) As Integer
+    Private Function getNumberOfCS(ByVal strCategorie As String) As Integer
 
-        getNumerOfCS = 0
+        getNumberOfCS = 0
 
         For Each itrCS As causeInfo In lstCS
 
             If itrCS.Typ = strCategorie Then
 
-                getNumerOfCS += 1
+                getNumberOfCS += 1
             End If
 
         Next
 
-        Return getNumerOfCS
+        Return getNumberOfCS
 
     End Function
 
@@ -37,20 +37,18 @@ Public Class FormDocViRA
         'loading files
         For Each itrFile As String In astrFiles
 
-            Dim dummy As New causeInfo
-
             'deserialize object
-            dummy = BinarySerialization.DeserializeObject(itrFile)
+            Dim info As causeInfo = BinarySerialization.DeserializeObject(itrFile)
 
             'add object
-            lstCS.Add(dummy)
-            If lstCategorie.Contains(dummy.Typ) = False Then
+            lstCS.Add(info)
+            If lstCategorie.Contains(info.Typ) = False Then
 
-                lstCategorie.Add(dummy.Typ)
+                lstCategorie.Add(info.Typ)
 
             End If
 
-            If dummy.Typ = "" AndAlso Debugger.IsAttached Then
+            If info.Typ = "" AndAlso Debugger.IsAttached Then
 
                 Stop
             End If

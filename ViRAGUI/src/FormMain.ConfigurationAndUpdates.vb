@@ -88,10 +88,10 @@ Partial Public Class FormMain
             End If
 
             If serialData.StartsWith("TAIL_RANGE=") Then
-                minmainRPM = serialData.Split("=")(1).Split("-")(0)
+                minTailRPM = serialData.Split("=")(1).Split("-")(0)
             End If
             If serialData.StartsWith("TAIL_RANGE=") Then
-                maxmainRPM = serialData.Split("=")(1).Split("-")(1)
+                maxTailRPM = serialData.Split("=")(1).Split("-")(1)
             End If
 
             If serialData.StartsWith("ENGINE_RANGE=") Then
@@ -110,7 +110,7 @@ Partial Public Class FormMain
             End If
             'Alarm configuration
             If serialData.StartsWith("RPM_MAX=") Then
-                strRPMMAx = serialData.Split("=")(1)
+                strRPMMax = serialData.Split("=")(1)
             End If
 
             If serialData.StartsWith("ALARM=") Then
@@ -236,7 +236,7 @@ Partial Public Class FormMain
         Try
 
             'Disconnect if connected
-            Dim IsFirmwareFileOkay As Boolean
+            Dim IsViRAModuleFound As Boolean
 
             Dim FlasherProcess As Diagnostics.Process
 
@@ -245,12 +245,12 @@ Partial Public Class FormMain
             Dim niceFlashMessages As StringBuilder
 
             'Exception checks
-            Dim strFirmwareFileawLines = ""
+            Dim strFirmwareFileLine = ""
             Try
-                ' This is an access check only. strFirmwareFileawLines ends up holding just the
+                ' This is an access check only. strFirmwareFileLine ends up holding just the
                 ' last line.
                 For Each Line As String In File.ReadAllLines(txbFirmwareFile.Text)
-                    strFirmwareFileawLines = Line
+                    strFirmwareFileLine = Line
                 Next
             Catch loAccessDeniedException As UnauthorizedAccessException
                 MessageBox.Show("Fehler beim Zugriff auf Firmware Update Datei: " & CR &
@@ -288,16 +288,16 @@ Partial Public Class FormMain
 
             'Now check for COM Ports for attached ViRA modules
 
-            IsFirmwareFileOkay = False
+            IsViRAModuleFound = False
 
             firmwareUpdate.lbInfo.Items.Add("Prüfe Kommunikation")
             Application.DoEvents()
             ' newPort is the port name the module answered on. Both wait loops below compare the
             ' live port list against it.
-            IsFirmwareFileOkay = probeCOMPorts(newPort)
+            IsViRAModuleFound = probeCOMPorts(newPort)
 
 
-            If Not IsFirmwareFileOkay Then
+            If Not IsViRAModuleFound Then
                 'MessageBox
                 MessageBox.Show("ViRA Modul wurde nicht gefunden!", strCaption, MessageBoxButtons.OK, MessageBoxIcon.Error)
                 Exit Sub
@@ -654,11 +654,11 @@ RebootOK:
                 With objStringBuilder
                     .AppendLine(";MODEL=" & modelName)
                     .AppendLine(";SESSION=" & Replace(txbSnapshotSession.Text, "%ModelName%", modelName, Compare:=CompareMethod.Text))
-                    Dim strFlagalt = txbSnapshotVariant.Text
+                    Dim strVariant = txbSnapshotVariant.Text
                     ' intIterator still holds the index chosen for the file name, so VARIANT
                     ' matches it. Without %id% it stays 0 and is unused.
-                    strFlagalt = Replace(strFlagalt, "%id%", leadingZero(intIterator, 4), Compare:=CompareMethod.Text)
-                    .AppendLine(";VARIANT=" & strFlagalt)
+                    strVariant = Replace(strVariant, "%id%", leadingZero(intIterator, 4), Compare:=CompareMethod.Text)
+                    .AppendLine(";VARIANT=" & strVariant)
 
                     ' The German culture fixes the date order and separators. "yyy" prints the
                     ' full four-digit year.

@@ -2,7 +2,7 @@ Partial Public Class FormMain
     Inherits Form
 
     Private Sub setControls()
-        Dim q As String = "GUI Control Initialisierung"
+        Dim strCaption As String = "GUI Control Initialisierung"
         Try
 
 
@@ -139,7 +139,7 @@ Partial Public Class FormMain
             End If
 
         Catch ex As Exception
-            MessageBox.Show("Fehler bei der Initialisierung der GUI: " & ex.ToString, q, MessageBoxButtons.OK, MessageBoxIcon.Error)
+            MessageBox.Show("Fehler bei der Initialisierung der GUI: " & ex.ToString, strCaption, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
 
@@ -647,7 +647,7 @@ Partial Public Class FormMain
         Return dblFreq
     End Function
 
-    Private Sub pbFreqSpectrum_MouseMove(sender As Object, e As MouseEventArgs) Handles pbDiagram.MouseMove
+    Private Sub pbDiagram_MouseMove(sender As Object, e As MouseEventArgs) Handles pbDiagram.MouseMove
 
         If IsViRAConnected Or IsSnapshotMode Then
             ' Gives the picture box focus so that mouse wheel events, which go to the focused
@@ -700,7 +700,7 @@ Partial Public Class FormMain
         Return count
     End Function
 
-    Public Sub zoomin()
+    Public Sub zoomIn()
         With FFTDiagram.Scope
             ' Each step removes 20 % of the visible height while it is above 1000. From 1200 one
             ' step goes to 960, so the floor can be undershot once. Example: 20000 becomes 16000.
@@ -737,7 +737,7 @@ Partial Public Class FormMain
             ' Only the sign counts, so a small delta of a fine wheel zooms as a notch of 120 does.
             ' Each wheel event moves one zoom step whatever its size. A system setting of 0 lines
             ' makes every turn zoom out, and page-wise scrolling (-1) reverses the direction.
-            If e.Delta * SystemInformation.MouseWheelScrollLines > 0 Then zoomin() Else zoomOut()
+            If e.Delta * SystemInformation.MouseWheelScrollLines > 0 Then zoomIn() Else zoomOut()
             HasSomethingChanged = True
 
         Catch ex As Exception
@@ -922,8 +922,8 @@ Partial Public Class FormMain
             nudTailRatio.Value = tailRatio
             nudminRPM.Value = minHeadRPM
             nudMaxRPM.Value = maxHeadRPM
-            nudMinTailRPM.Value = minmainRPM
-            nudMaxTailRPM.Value = maxmainRPM
+            nudMinTailRPM.Value = minTailRPM
+            nudMaxTailRPM.Value = maxTailRPM
             nudMinEngineRPM.Value = minEngineRPM
             nudMaxEngineRPM.Value = maxEngineRPM
             nudRMSAlarm.Value = strRMSAlarm
@@ -941,7 +941,7 @@ Partial Public Class FormMain
             cbACCScale.Text = strACCScale
             cbGYScale.Text = strGYScale
             cbAxis.Text = strAxis
-            cbRPMLimit.Text = strRPMMAx
+            cbRPMLimit.Text = strRPMMax
             cbModuleEmulation.Text = strEmulationType
             nudMeanVal.Value = strMeanValCount
             cbUseDI.Checked = UseDelayedInit
@@ -1129,7 +1129,7 @@ Partial Public Class FormMain
 
     Private Sub btnZoom_Click(sender As Object, e As EventArgs) Handles btnZoomIn.Click, btnZoomOut.Click
         If IsAutoZoomModeActive Then btnAutoZoom_Click(Me, Nothing)
-        If sender Is btnZoomIn Then zoomin() Else zoomOut()
+        If sender Is btnZoomIn Then zoomIn() Else zoomOut()
     End Sub
 
     Private Sub btnPause_Click(sender As Object, e As EventArgs) Handles btnPause.Click

@@ -162,7 +162,7 @@ Partial Public Class FormMain
     '' Indicates if analyzed unit is idle or moving (vibrating)
     Private IsAnalyzedSystemIdle As Boolean = True
 
-    '' Indicated of model changed (by user or by ViRA remilk )
+    '' Indicated of model changed (by user or by ViRA)
     Private IsViRAModelChanged As Boolean = False
 
     '' True, wenn ViRA ein Kommando erfolgreich verarbeitet hat
@@ -251,7 +251,7 @@ Partial Public Class FormMain
     ''' <summary>
     ''' Bin index within the current frame, reset at each "[FFT_START]".
     ''' </summary>
-    Private intC As Integer = 0
+    Private intBin As Integer = 0
 
 
     ''' <summary>
@@ -295,8 +295,8 @@ Partial Public Class FormMain
     Public minHeadRPMGUI As Long = 0
     Public maxHeadRPM As Long = 0
     Public maxHeadRPMlast As Long = 0
-    Public minmainRPM As Long = 0
-    Public maxmainRPM As Long = 0
+    Public minTailRPM As Long = 0
+    Public maxTailRPM As Long = 0
     Public minEngineRPM As Long = 0
     Public maxEngineRPM As Long = 0
 
@@ -304,7 +304,7 @@ Partial Public Class FormMain
     Public strGYScale As String = ""
     Public strSense As String = ""
     Public strAxis As String = ""
-    Public strRPMMAx As String = ""
+    Public strRPMMax As String = ""
 
     Public strgForceXMax As String = ""
     Public strgForceXMin As String = ""
@@ -500,7 +500,7 @@ Partial Public Class FormMain
 
                 While IsViRAConnected And Not ShouldThreadStop
 
-                    Dim IntensityValue As Double = 0
+                    Dim FrequencyStep As Double = 0
 
                     ' Commands are sent and a frame is polled only when no unsolicited bytes are
                     ' waiting. Otherwise the Else branch drains and logs them first.
@@ -707,13 +707,13 @@ Partial Public Class FormMain
 
                         '' Read the first two lines (frequency step and unit temperature)
                         Try
-                            ' The first value is the frequency step per bin. Bin intC gets (intC +
-                            ' 1) * step, so a step of 12.5 gives 12.5 Hz for bin 0 and 50 Hz for
-                            ' bin 3.
+                            ' The first value is the frequency step per bin. Bin intBin gets
+                            ' (intBin + 1) * step, so a step of 12.5 gives 12.5 Hz for bin 0 and
+                            ' 50 Hz for bin 3.
                             cmd = SerialPortViRA.ReadTo(EOL).Trim
                             ' CDbl parses with the thread culture set to en-US above, so the
                             ' decimal separator is a point.
-                            IntensityValue = CDbl(cmd)
+                            FrequencyStep = CDbl(cmd)
 
                             cmd = SerialPortViRA.ReadTo(EOL).Trim
                             unitTemperature = CDbl(cmd)
@@ -728,7 +728,7 @@ Partial Public Class FormMain
                         ' The peak and bin index restart for every frame.
                         PeakFrequency(0) = 0
                         PeakMagnitude(0) = 0
-                        intC = 0
+                        intBin = 0
 
                         Dim iCounter As Integer = 0
                         ' Captured once per frame, so changing hold mode during a frame cannot
@@ -767,16 +767,16 @@ Partial Public Class FormMain
 
                                             ' the position in the array always corresponds to the bit 
                                             ' so we don't need to read it from the received data
-                                            FFTFrequencies(intC) = (intC + 1) * IntensityValue
+                                            FFTFrequencies(intBin) = (intBin + 1) * FrequencyStep
 
                                             '' Write into our freq array 
-                                            FFTFreqs(intC) = (intC + 1) * IntensityValue
+                                            FFTFreqs(intBin) = (intBin + 1) * FrequencyStep
                                             '' Write into the magnitude array
-                                            FFTMagnitudes(intC) = Convert.ToInt32(cmd)
+                                            FFTMagnitudes(intBin) = Convert.ToInt32(cmd)
 
                                             '' Write into the integrator
-                                            IntegratorFFTMagnitudes(IntegratorCount, intC) = FFTMagnitudes(intC)
-                                            IntegratorFFTFrequencies(IntegratorCount, intC) = FFTFreqs(intC)
+                                            IntegratorFFTMagnitudes(IntegratorCount, intBin) = FFTMagnitudes(intBin)
+                                            IntegratorFFTFrequencies(IntegratorCount, intBin) = FFTFreqs(intBin)
 
                                             '' Let's check if integrator should be used or not
                                             If UseIntegrator = False Then
@@ -785,18 +785,18 @@ Partial Public Class FormMain
                                                 ' value for this bin across integrator rows 0 to
                                                 ' IntegratorCount. Rows above IntegratorCount are
                                                 ' not checked, even once the integrator has wrapped.
-                                                If PeakMagnitude(0) < FFTMagnitudes(intC) Then
-                                                    PeakMagnitude(0) = CInt(FFTMagnitudes(intC))
-                                                    PeakFrequency(0) = FFTFrequencies(intC)
+                                                If PeakMagnitude(0) < FFTMagnitudes(intBin) Then
+                                                    PeakMagnitude(0) = CInt(FFTMagnitudes(intBin))
+                                                    PeakFrequency(0) = FFTFrequencies(intBin)
                                                 End If
 
 
                                             Else
                                                 '' Get the max peak from the local integration
                                                 For i As Integer = 0 To IntegratorCount
-                                                    If PeakMagnitude(0) < IntegratorFFTMagnitudes(i, intC) Then
-                                                        PeakMagnitude(0) = CInt(IntegratorFFTMagnitudes(i, intC))
-                                                        PeakFrequency(0) = IntegratorFFTFrequencies(i, intC)
+                                                    If PeakMagnitude(0) < IntegratorFFTMagnitudes(i, intBin) Then
+                                                        PeakMagnitude(0) = CInt(IntegratorFFTMagnitudes(i, intBin))
+                                                        PeakFrequency(0) = IntegratorFFTFrequencies(i, intBin)
                                                     End If
 
                                                 Next
@@ -804,9 +804,9 @@ Partial Public Class FormMain
                                             End If
 
                                             '' Write into the magnitude array for snapshot reasons
-                                            ChannelMagnitudes(0, intC) = FFTMagnitudes(intC)
+                                            ChannelMagnitudes(0, intBin) = FFTMagnitudes(intBin)
 
-                                            intC += 1
+                                            intBin += 1
 
                                         End If
 

@@ -346,19 +346,19 @@ Partial Public Class FormMain
     ''' Also fires when calcDiagramScope rewrites the value, which keeps intScopeMax and the x-axis
     ''' legend in step with the unit change.
     ''' </summary>
-    Private Sub nud_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles nudScopeMax.ValueChanged
+    Private Sub nudScopeMax_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles nudScopeMax.ValueChanged
         intScopeMax = nudScopeMax.Value
         intScopeMaxFreq = If(bolUseHz, intScopeMax, intScopeMax / 60)
         intScopeMaxRPM = If(bolUseHz, intScopeMax * 60, intScopeMax)
         HasToUpdateXAxisLegend = True
     End Sub
 
-    Private Sub pbFreqSpectrum_MouseEnter(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles pbDiagram.MouseEnter
+    Private Sub pbDiagram_MouseEnter(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles pbDiagram.MouseEnter
         IsDiagramFocused = True
         If IsViRAConnected Then Cursor.Hide()
     End Sub
 
-    Private Sub pbFreqSpectrum_MouseLeave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles pbDiagram.MouseLeave
+    Private Sub pbDiagram_MouseLeave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles pbDiagram.MouseLeave
         IsDiagramFocused = False
         If IsViRAConnected Or IsSnapshotMode Then
             Cursor.Show()
@@ -385,7 +385,7 @@ Partial Public Class FormMain
 #End Region
 
 #Region "VIRA related functions"
-    Private Sub btnUpdate_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnUpdateModule.Click
+    Private Sub btnUpdateModule_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnUpdateModule.Click
         Try
             disableGUI()
             ' Only settings that differ from the stored values are sent, each on its own. Every
@@ -535,8 +535,8 @@ Partial Public Class FormMain
 
     Private Sub nudminRPM_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles nudminRPM.ValueChanged
         If (Not IsNewConfigFromViRA) And (IsGUILoaded) Then
-            ' BurlyWood marks a setting as changed but not yet sent. btnUpdate_Click resets it to
-            ' White.
+            ' BurlyWood marks a setting as changed but not yet sent. btnUpdateModule_Click resets
+            ' it to White.
             nudminRPM.BackColor = Color.BurlyWood
         End If
     End Sub
@@ -546,7 +546,7 @@ Partial Public Class FormMain
             nudMaxRPM.BackColor = Color.BurlyWood
         End If
     End Sub
-    Private Sub txbTailRatio_TextChanged(sender As Object, e As EventArgs) Handles txbVibMain.TextChanged, txbVibTail.TextChanged, txbVibEngine.TextChanged, txbVibMisc.TextChanged, txbVibIdle.TextChanged
+    Private Sub txbVibLevel_TextChanged(sender As Object, e As EventArgs) Handles txbVibMain.TextChanged, txbVibTail.TextChanged, txbVibEngine.TextChanged, txbVibMisc.TextChanged, txbVibIdle.TextChanged
         If (Not IsNewConfigFromViRA) And (IsGUILoaded) Then
             CType(sender, TextBox).BackColor = Color.BurlyWood
         End If
@@ -576,11 +576,11 @@ Partial Public Class FormMain
         dblHeadLevelMax = 0
     End Sub
 
-    Private Sub pbHEngineLevelMax_DoubleClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub pbEngineLevelMax_DoubleClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
         dblEngineLevelMax = 0
     End Sub
 
-    Private Sub pbMiscvelMax_DoubleClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub pbMiscLevelMax_DoubleClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
         dblMiscLevelMax = 0
     End Sub
 
@@ -588,7 +588,7 @@ Partial Public Class FormMain
         dblmainLevelMax = 0
     End Sub
 
-    Private Sub cbAccelRange_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cbACCScale.SelectedIndexChanged, cbGYScale.SelectedIndexChanged, cbAxis.SelectedIndexChanged, cbRPMLimit.SelectedIndexChanged, cbModuleEmulation.SelectedIndexChanged
+    Private Sub cbModuleSetting_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cbACCScale.SelectedIndexChanged, cbGYScale.SelectedIndexChanged, cbAxis.SelectedIndexChanged, cbRPMLimit.SelectedIndexChanged, cbModuleEmulation.SelectedIndexChanged
         CType(sender, ComboBox).BackColor = Color.BurlyWood
     End Sub
 
@@ -756,7 +756,7 @@ Partial Public Class FormMain
                 sendChangedSetting("acc_scale", cbACCScale.Text, strACCScale)
                 sendChangedSetting("gy_scale", cbGYScale.Text, strGYScale)
                 sendChangedSetting("use_axis", cbAxis.Text, strAxis)
-                sendChangedSetting("rpm_max", cbRPMLimit.Text, strRPMMAx)
+                sendChangedSetting("rpm_max", cbRPMLimit.Text, strRPMMax)
             ElseIf sender Is btnUpdateModuleConfiguration Then
                 sendChangedSetting("emu", cbModuleEmulation.Text, strEmulationType)
                 sendChangedSetting("mean", nudMeanVal.Value.ToString(), strMeanValCount)

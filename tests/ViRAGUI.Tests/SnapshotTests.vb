@@ -168,7 +168,7 @@ Public Class SnapshotTests
         IO.File.WriteAllLines(file, {";MODEL=Jet"}.Concat(Enumerable.Range(1, 50).Select(Function(i) "0;" & i * 20 & ";4000")))
         ClickLoad1(file)
         For Each x In {100, 101, 102, 103}
-            Invoke(frm, "pbFreqSpectrum_MouseMove", frm, New MouseEventArgs(MouseButtons.None, 0, x, 50, 0))
+            Invoke(frm, "pbDiagram_MouseMove", frm, New MouseEventArgs(MouseButtons.None, 0, x, 50, 0))
             Assert.EndsWith("  4  ", Ctl(Of Label)(frm, "lblCursorInfo").Text)
         Next
     End Sub
@@ -181,7 +181,7 @@ Public Class SnapshotTests
             ClickLoad1(file, ch)
         Next
         Dim readout = Function()
-                          Invoke(frm, "pbFreqSpectrum_MouseMove", frm, New MouseEventArgs(MouseButtons.None, 0, 100, 50, 0))
+                          Invoke(frm, "pbDiagram_MouseMove", frm, New MouseEventArgs(MouseButtons.None, 0, 100, 50, 0))
                           Return Ctl(Of Label)(frm, "lblCursorInfo").Text
                       End Function
         Assert.EndsWith("  4  ", readout())
