@@ -231,8 +231,6 @@ Partial Public Class FormMain
         Dim newPort As String
         Dim strCaption As String = "ViRA Firmware Update"
 
-        Dim viraPort As Ports.SerialPort
-
         Try
 
             'Disconnect if connected
@@ -316,7 +314,6 @@ Partial Public Class FormMain
                 .StartInfo.FileName = "teensy"
                 .StartInfo.CreateNoWindow = True
                 .Start()
-                .StartInfo.CreateNoWindow = True
             End With
 
             'Check if previous compile was done and is correct
@@ -493,21 +490,19 @@ RebootOK:
     Public Function DiagXValueToFrequency(ByVal x As Integer) As Double
         'Get (maximum) frequency value of a x pixel position in Graph
 
-        Dim MaxFrequency As Integer = intScopeMaxFreq
         ' Maps pixels to frequency linearly. With width 1024 and intScopeMaxFreq 500, x = 512
         ' gives 250. "/" divides as Double, so a zero width yields Infinity or NaN rather than an
         ' exception.
-        Return (x * MaxFrequency) / pbDiagram.Width
+        Return (x * intScopeMaxFreq) / pbDiagram.Width
 
     End Function
 
     Public Function Frequency2DiagXValue(ByVal freq As Double) As Integer
         'Get x-pixel value of a frequency
-        Dim MaxFrequency As Integer = intScopeMaxFreq
-        If MaxFrequency <> 0 Then
+        If intScopeMaxFreq <> 0 Then
             ' This is the inverse of DiagXValueToFrequency. With width 1024 and max 500, 250 gives
             ' 512. CInt rounds half to even.
-            Return CInt(freq * pbDiagram.Width / MaxFrequency)
+            Return CInt(freq * pbDiagram.Width / intScopeMaxFreq)
         Else
             Return 0
         End If
@@ -548,7 +543,7 @@ RebootOK:
             strFFTMagnitude = New Collections.ArrayList
 
             'Fetch FFT Data from Device
-            For i = 0 To 1023 Step 1
+            For i = 0 To FFT_SIZE - 1 Step 1
                 ' This requires at least 1024 entries in both arrays. Fewer entries, or an array
                 ' that is Nothing, throws into the outer Catch. Numbers use the current culture's
                 ' decimal separator. The first column is always "0" under the RAW header.
@@ -683,8 +678,7 @@ RebootOK:
                     objStringBuilder.AppendLine(line)
                 Next
                 ' The checksum field is always written as "-".
-                Dim strChecksum = "-"
-                objStringBuilder.AppendLine(";CHECK=[" & strChecksum & "]")
+                objStringBuilder.AppendLine(";CHECK=[-]")
 
                 ' Encoding.Default writes in the system ANSI code page.
                 File.WriteAllText(strFileName, objStringBuilder.ToString, System.Text.Encoding.Default)

@@ -49,7 +49,6 @@ Partial Public Class FormMain
             cbModuleEmulation.Enabled = IsViRAConnected
             btnLive.Enabled = IsViRAConnected
             cbUseDotLineStyle.Enabled = IsViRAConnected Or IsSnapshotMode
-            cbShowComponentNames.Enabled = IsViRAConnected
             cbUseSmoothing.Enabled = IsViRAConnected Or IsSnapshotMode
             cbShowMeasDots.Enabled = IsViRAConnected Or IsSnapshotMode
             btnScreenshot.Enabled = IsViRAConnected Or IsSnapshotMode
@@ -97,7 +96,6 @@ Partial Public Class FormMain
             txbVibTail.Enabled = IsViRAConnected
             txbVibMisc.Enabled = IsViRAConnected
 
-            btnUpdateModule.Enabled = IsViRAConnected
             btnUpdateModuleConfiguration.Enabled = IsViRAConnected
             btnTestAlarmEngine.Enabled = IsViRAConnected
             btnTestAlarmMisc.Enabled = IsViRAConnected
@@ -574,7 +572,6 @@ Partial Public Class FormMain
 
         myMySettings.bolAutoCheckUpateOnStart = cbAutoCheckUpdateOnStart.Checked
         myMySettings.boluseDotLine = cbUseDotLineStyle.Checked
-        myMySettings.bolShowComponentName = cbShowComponentNames.Checked
         myMySettings.bolShowMeas = cbShowMeasDots.Checked
 
         myMySettings.NUM_GRID_X = nudGridLinesX.Value
@@ -630,7 +627,7 @@ Partial Public Class FormMain
     End Sub
 
     Public Function GetAppropriateFFTFrequency(ByVal dblFreq As Double) As Double
-        For idx = 0 To 1022
+        For idx = 0 To FFT_SIZE - 2
             ' Reads FFTFrequencies(idx + 1) up to index 1023, so the table must hold at least 1024
             ' entries.
             If FFTFrequencies(idx) <= dblFreq And FFTFrequencies(idx + 1) > dblFreq Then

@@ -786,7 +786,7 @@ Partial Public Class FormMain
                                                 ' IntegratorCount. Rows above IntegratorCount are
                                                 ' not checked, even once the integrator has wrapped.
                                                 If PeakMagnitude(0) < FFTMagnitudes(intBin) Then
-                                                    PeakMagnitude(0) = CInt(FFTMagnitudes(intBin))
+                                                    PeakMagnitude(0) = FFTMagnitudes(intBin)
                                                     PeakFrequency(0) = FFTFrequencies(intBin)
                                                 End If
 
@@ -859,8 +859,6 @@ Partial Public Class FormMain
                                             ' strHeadRPM starts with it.
                                             cmd = cmd.Substring(cmd.IndexOf(":") + 1)
                                             strHeadRPM = cmd.Split("/")(0)
-                                            strHeadRPM = cmd.Split("/")(0)
-                                            strHeadRPM = cmd.Split("/")(0)
                                             strTailRPM = cmd.Split("/")(1)
                                             strEngineRPM = cmd.Split("/")(2)
                                             strMiscRPM = cmd.Split("/")(3)
@@ -895,10 +893,6 @@ Partial Public Class FormMain
 
                                         If cmd.StartsWith("MIN_GFORCE_LST:") Then
                                             strgForceZMin = cmd.Split(":")(1).Split("/")(2).Replace("[mg]", "")
-                                        End If
-
-                                        If cmd.StartsWith("MIN_GFORCE_LST:") Then
-                                            strgForceXMin = cmd.Split(":")(1).Split("/")(0)
                                         End If
 
                                         If cmd.StartsWith("RMSALERT:") Then

@@ -399,11 +399,11 @@ Partial Public Class FormMain
                 WaitUntilViRAHasProcessedCommands()
             End If
             If Not nudTailRatio.Value = tailRatio Then
-                sendViRAcommand("tail=" & nudTailRatio.Text.ToString())
+                sendViRAcommand("tail=" & nudTailRatio.Text)
                 WaitUntilViRAHasProcessedCommands()
             End If
             If nudRMSAlarm.Value <> strRMSAlarm Then
-                sendViRAcommand("rmsAlarm=" & nudRMSAlarm.Text.ToString())
+                sendViRAcommand("rmsAlarm=" & nudRMSAlarm.Text)
                 WaitUntilViRAHasProcessedCommands()
             End If
 
@@ -485,11 +485,9 @@ Partial Public Class FormMain
             nudMainRatio.BackColor = Color.White
             nudTailRatio.BackColor = Color.White
             txbModelName.BackColor = Color.White
-            nudMainRatio.BackColor = Color.White
             nudRMSAlarm.BackColor = Color.White
             cbACCScale.BackColor = Color.White
             cbSensorMode.BackColor = Color.White
-            cbACCScale.BackColor = Color.White
             txbVibMain.BackColor = Color.White
             txbVibTail.BackColor = Color.White
             txbVibMisc.BackColor = Color.White

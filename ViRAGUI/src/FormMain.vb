@@ -4,7 +4,7 @@ Imports System.Threading
 Imports System.IO.Ports
 Imports System.Enum
 Imports System.Net
-Imports ViRA_Serializer.ViRACom
+Imports ViRA_Serializer
 Imports System.Threading.Thread
 Imports System.ComponentModel
 
