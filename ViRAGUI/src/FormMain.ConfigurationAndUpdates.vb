@@ -534,20 +534,20 @@ RebootOK:
         Dim strMessageCaption As String = "Snapshot Erstellung"
 
         Try
-            Dim strFFTMagnitude As Collections.ArrayList
+            Dim strFFTDataLines As Collections.ArrayList
             Dim i As Integer
 
             'input checking
             Dim strFileName As String
             Dim intIterator As Integer
-            strFFTMagnitude = New Collections.ArrayList
+            strFFTDataLines = New Collections.ArrayList
 
             'Fetch FFT Data from Device
             For i = 0 To FFT_SIZE - 1 Step 1
                 ' This requires at least 1024 entries in both arrays. Fewer entries, or an array
                 ' that is Nothing, throws into the outer Catch. Numbers use the current culture's
                 ' decimal separator. The first column is always "0" under the RAW header.
-                strFFTMagnitude.Add("0;" & FFTFrequencies(i).ToString & ";" & FFTMagnitudes(i).ToString)
+                strFFTDataLines.Add("0;" & FFTFrequencies(i).ToString & ";" & FFTMagnitudes(i).ToString)
             Next
 
             ' This check runs after the data copy. With a loaded snapshot and no live view,
@@ -674,7 +674,7 @@ RebootOK:
                 'And add data
 
                 objStringBuilder.AppendLine(";RAW;FREQ;MAGNITUDE")
-                For Each line As String In strFFTMagnitude
+                For Each line As String In strFFTDataLines
                     objStringBuilder.AppendLine(line)
                 Next
                 ' The checksum field is always written as "-".

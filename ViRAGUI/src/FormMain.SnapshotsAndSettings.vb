@@ -243,8 +243,8 @@ Partial Public Class FormMain
             ' IsSnapshotMode tells whether a snapshot channel still holds data; offline the controls
             ' and the diagram follow at once. Exceptions from the diagram are ignored.
             IsSnapshotMode = False
-            For chkchn As Int32 = 1 To 4
-                If FFTDiagram.IsChannelActive(chkchn) Then
+            For channel As Int32 = 1 To 4
+                If FFTDiagram.IsChannelActive(channel) Then
                     IsSnapshotMode = True
                 End If
             Next

@@ -19,11 +19,11 @@ Partial Public Class FormMain
 
 #Region "*** Constants ***"
     ''' <summary>
-    ''' SAMPLE_THREAD and DRAW_Thread both equal 0, so a comparison against one also matches the
+    ''' SAMPLE_THREAD and DRAW_THREAD both equal 0, so a comparison against one also matches the
     ''' other. Only MAIN_THREAD has a distinct value.
     ''' </summary>
     Private Const SAMPLE_THREAD As Integer = 0
-    Private Const DRAW_Thread As Integer = 0
+    Private Const DRAW_THREAD As Integer = 0
     Private Const MAIN_THREAD As Integer = 1
 #End Region
 
