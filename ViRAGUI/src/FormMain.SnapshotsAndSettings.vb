@@ -351,6 +351,7 @@ Partial Public Class FormMain
         intScopeMaxFreq = If(bolUseHz, intScopeMax, intScopeMax / 60)
         intScopeMaxRPM = If(bolUseHz, intScopeMax * 60, intScopeMax)
         HasToUpdateXAxisLegend = True
+        HasSomethingChanged = True
     End Sub
 
     Private Sub pbDiagram_MouseEnter(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles pbDiagram.MouseEnter

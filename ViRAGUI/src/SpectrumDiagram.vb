@@ -282,12 +282,12 @@ Public Class SpectrumDiagram
 
     ''' <summary>
     ''' Highest magnitude of channel ch among its points whose rounded pixel x is nearest to x; 0
-    ''' where the channel has no point.
+    ''' where the channel is inactive or has no point.
     ''' </summary>
     Public Function getDiagramValueAtX(x As Integer, ch As Integer) As Integer
         Dim result As Double = 0
         Dim bestDistance As Integer = Integer.MaxValue
-        If _y(ch) Is Nothing Then Return 0
+        If Not _active(ch) OrElse _y(ch) Is Nothing Then Return 0
         For i As Integer = 0 To _y(ch).Length - 1
             Dim distance As Integer = Math.Abs(roundedPixelX(_x(ch)(i)) - x)
             If distance < bestDistance OrElse (distance = bestDistance AndAlso _y(ch)(i) > result) Then

@@ -77,6 +77,7 @@ Public Class DiagramTests
         Dim d = NewDiagram()
         ' 250 Hz and 251 Hz both round to pixel 100, 50 Hz lies on pixel 20.
         d.setRawData(New Double() {50, 250, 251}, New Integer() {300, 700, 900}, 3, 60, 1, 1)
+        d.SetChannelActive(1, True)
         Assert.Equal(900, d.getDiagramValueAtX(100, 1))
         Assert.Equal(300, d.getDiagramValueAtX(20, 1))
         Assert.Equal(300, d.getDiagramValueAtX(35, 1))

@@ -187,6 +187,25 @@ Public Class SnapshotTests
         Assert.EndsWith("  4  ", readout())
         Ctl(Of CheckBox)(frm, "cbChannel2").Checked = False
         Assert.EndsWith("  2  ", readout())
+        ' with no channel drawn, the last live frame from before the stop gives no amplitude
+        Diagram().setRawData(freqs, mags, 512, 60, 1, 0)
+        Ctl(Of CheckBox)(frm, "cbChannel1").Checked = False
+        Assert.EndsWith("UpM    ", readout())
+    End Sub
+
+    <Fact>
+    Public Sub NewScopeIsDrawnOfflineAtOnce()
+        Cursor.Position = Point.Empty ' off the diagram, whose mouse moves redraw it
+        Dim file = Path.Combine(dir, "flat.vir")
+        IO.File.WriteAllLines(file, {";MODEL=Jet"}.Concat(Enumerable.Range(1, 50).Select(Function(i) "0;" & i * 20 & ";4000")))
+        Ctl(Of ComboBox)(frm, "cbUnit").SelectedIndex = 0 ' Hz
+        Dim nud = Ctl(Of NumericUpDown)(frm, "nudScopeMax")
+        nud.Value = 1000
+        ClickLoad1(file)
+        Assert.True(WaitFor(Function() Not frm.HasSomethingChanged, 2))
+        Assert.Equal(60000, Diagram().Scope.maxVisibleX)
+        nud.Value = 500
+        Assert.True(WaitFor(Function() Diagram().Scope.maxVisibleX = 30000, 2))
     End Sub
 
     <Fact>
