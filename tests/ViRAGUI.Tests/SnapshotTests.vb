@@ -51,6 +51,13 @@ Public Class SnapshotTests
         End Using
     End Function
 
+    ''' <summary>Writes a snapshot of model Jet into dir: 50 rows at level, 20 Hz apart; returns its path.</summary>
+    Private Function FlatSnapshot(name As String, level As Integer) As String
+        Dim file = Path.Combine(dir, name)
+        IO.File.WriteAllLines(file, {";MODEL=Jet"}.Concat(Enumerable.Range(1, 50).Select(Function(i) "0;" & i * 20 & ";" & level)))
+        Return file
+    End Function
+
     Private Function Info1() As Object
         Return CType(GetField(frm, "snapshotInfo"), Array).GetValue(1)
     End Function
@@ -164,9 +171,7 @@ Public Class SnapshotTests
 
     <Fact>
     Public Sub CursorReadoutOfflineShowsTheNearestPointOfTheSnapshotCurve()
-        Dim file = Path.Combine(dir, "flat.vir")
-        IO.File.WriteAllLines(file, {";MODEL=Jet"}.Concat(Enumerable.Range(1, 50).Select(Function(i) "0;" & i * 20 & ";4000")))
-        ClickLoad1(file)
+        ClickLoad1(FlatSnapshot("flat.vir", 4000))
         For Each x In {100, 101, 102, 103}
             Invoke(frm, "pbDiagram_MouseMove", frm, New MouseEventArgs(MouseButtons.None, 0, x, 50, 0))
             Assert.EndsWith("  4  ", Ctl(Of Label)(frm, "lblCursorInfo").Text)
@@ -176,9 +181,7 @@ Public Class SnapshotTests
     <Fact>
     Public Sub CursorReadoutOfflineReadsTheLastLoadedChannelWhileItIsDrawnElseTheFirstDrawn()
         For ch = 1 To 2
-            Dim file = Path.Combine(dir, "flat" & ch & ".vir"), level = ";" & ch * 2000
-            IO.File.WriteAllLines(file, {";MODEL=Jet"}.Concat(Enumerable.Range(1, 50).Select(Function(i) "0;" & i * 20 & level)))
-            ClickLoad1(file, ch)
+            ClickLoad1(FlatSnapshot("flat" & ch & ".vir", ch * 2000), ch)
         Next
         Dim readout = Function()
                           Invoke(frm, "pbDiagram_MouseMove", frm, New MouseEventArgs(MouseButtons.None, 0, 100, 50, 0))
@@ -196,12 +199,10 @@ Public Class SnapshotTests
     <Fact>
     Public Sub NewScopeIsDrawnOfflineAtOnce()
         Cursor.Position = Point.Empty ' off the diagram, whose mouse moves redraw it
-        Dim file = Path.Combine(dir, "flat.vir")
-        IO.File.WriteAllLines(file, {";MODEL=Jet"}.Concat(Enumerable.Range(1, 50).Select(Function(i) "0;" & i * 20 & ";4000")))
         Ctl(Of ComboBox)(frm, "cbUnit").SelectedIndex = 0 ' Hz
         Dim nud = Ctl(Of NumericUpDown)(frm, "nudScopeMax")
         nud.Value = 1000
-        ClickLoad1(file)
+        ClickLoad1(FlatSnapshot("flat.vir", 4000))
         Assert.True(WaitFor(Function() Not frm.HasSomethingChanged, 2))
         Assert.Equal(60000, Diagram().Scope.maxVisibleX)
         nud.Value = 500
